@@ -1,0 +1,52 @@
+Partial Class OperatorManagement
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MaterialGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents NotGlobalAlready As System.Windows.Forms.CheckBox
+    Friend WithEvents SaveTimer As System.Windows.Forms.Timer
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenStaOutput As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuInfomation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OperatorGridView As Arknights_GlowObjective.CustomHeaderDataGridView
+    Friend WithEvents TargetBulk As System.Windows.Forms.Button
+    Friend WithEvents DataClearStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateMaterialeTableForm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OperatorFilterButton As System.Windows.Forms.Button
+    Friend WithEvents SortResetButton As System.Windows.Forms.Button
+    Friend WithEvents FilterResetButton As System.Windows.Forms.Button
+    Friend WithEvents GlobalServer As System.Windows.Forms.Label
+    Friend WithEvents ChinaServer As System.Windows.Forms.Label
+    Friend WithEvents GlobalOperators As System.Windows.Forms.Label
+    Friend WithEvents ChinaOperators As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents PossessionCount As System.Windows.Forms.Label
+    Friend WithEvents GrobalRate As System.Windows.Forms.Label
+    Friend WithEvents ChinaRate As System.Windows.Forms.Label
+    Friend WithEvents PossRate As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents NotPossessionSW As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents GrowRegisterStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaterialRegiterStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TargetInitialize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents オプションToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LangChange_Japanese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LangChange_English As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LangChange_Chinese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToAppSizePos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UsedMaterialsStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColumnDisplayFilter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EventItemPlanStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupSelect As System.Windows.Forms.Button
+    Friend WithEvents OperatorNameSearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrustSyncSw As System.Windows.Forms.ToolStripMenuItem
+End Class

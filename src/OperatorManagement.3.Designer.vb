@@ -1,0 +1,54 @@
+Partial Class OperatorManagement
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EventPlanEnableSw As CheckBox
+    Friend WithEvents matedefSort As DataGridViewTextBoxColumn
+    Friend WithEvents MaterialID As DataGridViewTextBoxColumn
+    Friend WithEvents MaterialName As DataGridViewTextBoxColumn
+    Friend WithEvents 所持数 As DataGridViewTextBoxColumn
+    Friend WithEvents 加工割合 As DataGridViewTextBoxColumn
+    Friend WithEvents 必要数 As DataGridViewTextBoxColumn
+    Friend WithEvents 加工反映 As DataGridViewTextBoxColumn
+    Friend WithEvents 不足数 As DataGridViewTextBoxColumn
+    Friend WithEvents 余り As DataGridViewTextBoxColumn
+    Friend WithEvents ColorToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SaveStripMenu As ToolStripMenuItem
+    Friend WithEvents UpdateCheckToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MainToolToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents InputDataToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents APManageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PenguinStatisticsPageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TrainingProgress As ProgressBar
+    Friend WithEvents DoneTime As Label
+    Friend WithEvents ScheduleTime As Label
+    Friend WithEvents ArknightsToolBoxdepotToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents defaultSort As DataGridViewTextBoxColumn
+    Friend WithEvents コード As DataGridViewTextBoxColumn
+    Friend WithEvents レアリティ As DataGridViewTextBoxColumn
+    Friend WithEvents オペレータ As DataGridViewTextBoxColumn
+    Friend WithEvents 潜在 As DataGridViewComboBoxColumn
+    Friend WithEvents 信頼度 As DataGridViewTextBoxColumn
+    Friend WithEvents 逆理演算 As DataGridViewCheckBoxColumn
+    Friend WithEvents 現在昇進 As DataGridViewTextBoxColumn
+    Friend WithEvents 目標昇進 As DataGridViewTextBoxColumn
+    Friend WithEvents 現在レベル As DataGridViewTextBoxColumn
+    Friend WithEvents 目標レベル As DataGridViewTextBoxColumn
+    Friend WithEvents 現在スキル As DataGridViewTextBoxColumn
+    Friend WithEvents 目標スキル As DataGridViewTextBoxColumn
+    Friend WithEvents 現在特化1 As DataGridViewTextBoxColumn
+    Friend WithEvents 目標特化1 As DataGridViewTextBoxColumn
+    Friend WithEvents 現在特化2 As DataGridViewTextBoxColumn
+    Friend WithEvents 目標特化2 As DataGridViewTextBoxColumn
+    Friend WithEvents 現在特化3 As DataGridViewTextBoxColumn
+    Friend WithEvents 目標特化3 As DataGridViewTextBoxColumn
+    Friend WithEvents 現在モジュールX As DataGridViewTextBoxColumn
+    Friend WithEvents 目標モジュールX As DataGridViewTextBoxColumn
+    Friend WithEvents 現在モジュールY As DataGridViewTextBoxColumn
+    Friend WithEvents 目標モジュールY As DataGridViewTextBoxColumn
+    Friend WithEvents 現在モジュールD As DataGridViewTextBoxColumn
+    Friend WithEvents 目標モジュールD As DataGridViewTextBoxColumn
+    Friend WithEvents 現在モジュールA As DataGridViewTextBoxColumn
+    Friend WithEvents 目標モジュールA As DataGridViewTextBoxColumn
+    Friend WithEvents グループ As DataGridViewComboBoxColumn
+    Friend WithEvents SharingOfTrainingLebelToolStripMenuItem As ToolStripMenuItem
+End Class
