@@ -22,15 +22,15 @@ Public Class Form4_MaterialProcess
 
         ' Header cells take column, row, column span and row span, and the rows stay within the
         ' three set by ColumnHeaderRowCount.
-        AddHeaderCell(0, 0, 1, 2, False, n.systemLang(HeaderName.CreateMaterial))
-        AddHeaderCell(0, 2, 1, 1, False, n.systemLang(HeaderName.MaterialN))
-        AddHeaderCell(1, 0, 6, 1, False, n.systemLang(HeaderName.Sources))
-        AddHeaderCell(1, 1, 2, 1, False, n.systemLang(HeaderName.Source) & "1")
-        AddHeaderCell(3, 1, 2, 1, False, n.systemLang(HeaderName.Source) & "2")
-        AddHeaderCell(5, 1, 2, 1, False, n.systemLang(HeaderName.Source) & "3")
+        AddHeaderCell(0, 0, 1, 2, False, n.systemLang(SystemLangList.加工生成物))
+        AddHeaderCell(0, 2, 1, 1, False, n.systemLang(SystemLangList.素材名))
+        AddHeaderCell(1, 0, 6, 1, False, n.systemLang(SystemLangList.加工必要素材))
+        AddHeaderCell(1, 1, 2, 1, False, n.systemLang(SystemLangList.素材) & "1")
+        AddHeaderCell(3, 1, 2, 1, False, n.systemLang(SystemLangList.素材) & "2")
+        AddHeaderCell(5, 1, 2, 1, False, n.systemLang(SystemLangList.素材) & "3")
         For ii As Integer = 1 To 5 Step 2
-            AddHeaderCell(ii, 2, 1, 1, False, n.systemLang(HeaderName.MaterialN))
-            AddHeaderCell(ii + 1, 2, 1, 1, False, n.systemLang(HeaderName.MateCount))
+            AddHeaderCell(ii, 2, 1, 1, False, n.systemLang(SystemLangList.素材名))
+            AddHeaderCell(ii + 1, 2, 1, 1, False, n.systemLang(SystemLangList.数))
         Next
 
         ' Rarity runs from 4 down to 0 so the highest rarity is listed first; within one rarity,

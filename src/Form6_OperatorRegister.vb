@@ -17,8 +17,8 @@ Partial Public Class Form6_OperatorRegister
         ' The language is read only at Load, so a later language change in the main window is not
         ' shown until the dialog is reopened.
         langData = mainform.LanguageData(mainform.LangMode)
-        RegisterButton.Text = langData.systemLang(LangIndex.Toroku)
-        Description.Text = langData.systemLang(LangIndex.CO_Sousa)
+        RegisterButton.Text = langData.systemLang(SystemLangList.登録)
+        Description.Text = langData.systemLang(SystemLangList.オペレータ登録説明)
 
         ' With no new-row placeholder, RowCount - 1 in AddOperator is always the row just added.
         OperatorGrowGridView.AllowUserToAddRows = False

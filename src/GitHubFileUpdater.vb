@@ -19,7 +19,7 @@ Public Class GitHubFileUpdater
         Me.RepositoryName = "InputItem"
         Me.BranchName = "main"
         Me.LocalFolderPath = Config.Inputdir
-        Me.LastCheckFilePath = Config.LastCheckDate
+        Me.LastCheckFilePath = Config.LastCheckDate_input
         ClientAddHeader(Client)
     End Sub
     ''' <summary>

@@ -117,10 +117,10 @@ Public Class LoadOperatorData
                         ' Add throws if the row already lists the material under
                         ' mateNameIndex(2000).
                         cost.Add(mateNameIndex(2000), ELITECOIN(CInt(cache), 0))
-                        .Evolve(1) = cost
+                        .Elite(1) = cost
                     Case 1
                         cost.Add(mateNameIndex(2000), ELITECOIN(CInt(cache), 1))
-                        .Evolve(2) = cost
+                        .Elite(2) = cost
                     Case 2
                         .SkillLevel(2) = cost
                     Case 3

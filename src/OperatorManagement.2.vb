@@ -46,7 +46,7 @@ Partial Public Class OperatorManagement
             LanguageData(i) = New LanguageData(i, Langcsv)
         Next
         'Opeinfocsvファイルからオペレータの初期情報を読み込み
-        opeCnt = LoadOperatorData(Opeinfocsv, operatorData, userOperatorLevel, opeLack, opeNoCode, opeCodeNo)
+        opeCnt = LoadOperatorData.LOADOPERATORINFODATA(Opeinfocsv, operatorData, userOperatorLevel, opeLack, opeNoCode, opeCodeNo)
         'Opecsvファイルからオペレータの素材pt情報を読み込み
         LoadOperatorMaterialData(Opecsv, opeCodeNo, mateNameIndex, operatorData)
         expCnt = LoadExpAndCoinData(Expcsv, expData)
@@ -329,7 +329,7 @@ Partial Public Class OperatorManagement
             .Cells(レアリティ.Index).Value = operatorInfo.Rarity
             ' Only the first four characters are shown. The full code is still used as the key for
             ' the name lookup.
-            .Cells(コード.Index).Value = Left(operatorInfo.Code, 4)
+            .Cells(コード.Index).Value = Strings.Left(operatorInfo.Code, 4)
             .Cells(オペレータ.Index).Value = LanguageData(LangMode).opeNameLang.Item(operatorInfo.Code)
             ' Operator rarity must be 1 to 6, the range sized for RarityColor.
             Dim CellBackColor As Color = ucolor.RarityColor(operatorInfo.Rarity)

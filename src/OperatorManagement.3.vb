@@ -478,7 +478,7 @@ Partial Public Class OperatorManagement
         For iCnt As Long = 0 To opeCnt - 1
             ' The per-material totals are resized and reset on each pass, so nothing carries over
             ' from the previous calculation.
-            operatorData(iCnt).RedimLackMaterial(mateCnt - 1)
+            operatorData(iCnt).RedimLackMaterial(mateCnt - 1, False)
             LakStr = ""
             Done = False
 

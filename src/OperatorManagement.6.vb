@@ -1,9 +1,6 @@
 Partial Public Class OperatorManagement
     Inherits System.Windows.Forms.Form
 
-    Public Const 経験値 As Long = 1000
-    Public Const 龍門幣 As Long = 2000
-
     '干員データ
     '素材情報
     '経験値作成

@@ -35,18 +35,18 @@ Partial Public Class OperatorManagement
                         ' up to the current level.
                         exp = expData(0).Exp(MAXLEVEL(rare, 0)) + expData(1).Exp(MAXLEVEL(rare, 1)) + expData(2).Exp(userOpeLevel.Level)
                         coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(MAXLEVEL(rare, 1)) + expData(2).Coin(userOpeLevel.Level) + ELITECOIN(rare, 0) + ELITECOIN(rare, 1)
-                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).EliteLevel(1)
+                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).Elite(1)
                             ' Dictionary keys are used directly as array indexes, so they must lie
                             ' in 0..mateCnt-1.
                             mateForms(k.Key) += k.Value
                         Next
-                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).EliteLevel(2)
+                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).Elite(2)
                             mateForms(k.Key) += k.Value
                         Next
                     Case 1
                         exp = expData(0).Exp(MAXLEVEL(rare, 0)) + expData(1).Exp(userOpeLevel.Level)
                         coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(userOpeLevel.Level) + ELITECOIN(rare, 1)
-                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).EliteLevel(1)
+                        For Each k As KeyValuePair(Of Long, Long) In operatorData(i).Elite(1)
                             mateForms(k.Key) += k.Value
                         Next
                     Case 0

@@ -925,6 +925,7 @@ Partial Class OperatorManagement
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.MaximizeBox = False
+        Me.MaximumSize = New System.Drawing.Size(1415, 0)
         Me.MinimumSize = New System.Drawing.Size(1085, 39)
         Me.Name = "OperatorManagement"
         Me.Text = "Operator Management Tool"

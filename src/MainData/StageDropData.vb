@@ -27,7 +27,7 @@ Namespace MainData
         ''' indices 0 to idx, so RedimOperaterRarity(6) allows 7 colours, and any previously set
         ''' colours are dropped.
         ''' </summary>
-        Default Public Property OperatorRarity(idx As Short) As Color
+        Default Public Property RarityColor(idx As Short) As Color
             Get
                 Return _OperatorRarity(idx)
             End Get
