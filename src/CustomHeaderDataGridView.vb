@@ -23,6 +23,22 @@ Public Class CustomHeaderDataGridView
         AddHandler HeaderCells.CollectionChanged, Sub() Invalidate()
     End Sub
 
+    ''' <summary>
+    ''' Mono raises CellValidated from CommitEdit before it stores the edited value. The event is
+    ''' then raised once the value is stored, so handlers read what was typed, as on .NET.
+    ''' </summary>
+    Protected Overrides Sub OnCellValidated(e As DataGridViewCellEventArgs)
+        If IsCurrentCellInEditMode AndAlso IsHandleCreated Then
+            BeginInvoke(New Action(Of DataGridViewCellEventArgs)(AddressOf RaiseCellValidated), e)
+        Else
+            RaiseCellValidated(e)
+        End If
+    End Sub
+
+    Private Sub RaiseCellValidated(e As DataGridViewCellEventArgs)
+        MyBase.OnCellValidated(e)
+    End Sub
+
     '結合セルが掛かる列の既定ヘッダーは背景だけ描く
     Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
         If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso

@@ -24,7 +24,7 @@ Partial Class Form10_EventPlan
     Private Sub InitializeComponent()
         Me.EventPlanEnableSw = New System.Windows.Forms.CheckBox()
         Me.AddEventButton = New System.Windows.Forms.Button()
-        Me.EventPlanGridView = New System.Windows.Forms.DataGridView()
+        Me.EventPlanGridView = New Arknights_GlowObjective.CustomHeaderDataGridView()
         Me.素材ID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.加工割合 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.素材名 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -120,7 +120,7 @@ Partial Class Form10_EventPlan
 
     Friend WithEvents EventPlanEnableSw As CheckBox
     Friend WithEvents AddEventButton As Button
-    Friend WithEvents EventPlanGridView As DataGridView
+    Friend WithEvents EventPlanGridView As CustomHeaderDataGridView
     Friend WithEvents 素材ID As DataGridViewTextBoxColumn
     Friend WithEvents 加工割合 As DataGridViewTextBoxColumn
     Friend WithEvents 素材名 As DataGridViewTextBoxColumn

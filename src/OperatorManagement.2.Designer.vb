@@ -1,7 +1,7 @@
 Partial Class OperatorManagement
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents MaterialGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents MaterialGridView As Arknights_GlowObjective.CustomHeaderDataGridView
     Friend WithEvents NotGlobalAlready As System.Windows.Forms.CheckBox
     Friend WithEvents SaveTimer As System.Windows.Forms.Timer
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip

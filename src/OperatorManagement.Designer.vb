@@ -7,7 +7,7 @@ Partial Class OperatorManagement
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.MaterialGridView = New System.Windows.Forms.DataGridView()
+        Me.MaterialGridView = New Arknights_GlowObjective.CustomHeaderDataGridView()
         Me.matedefSort = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.MaterialID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.MaterialName = New System.Windows.Forms.DataGridViewTextBoxColumn()
