@@ -15,8 +15,7 @@ Public Class Form14_ShareForm
     ''' </summary>
     Private ReadOnly _httpClient As New HttpClient()
 
-    ' Cloud Functions API
-    Private Const API_BASE_URL As String = "https://api.rosterlink.example"
+    ' Cloud Functions API (the base address is the ShareApiBaseUrl setting)
     Private Const SAVE_ENDPOINT As String = "/saveCharacterDataHttp"
 
     Public Sub New()
@@ -188,7 +187,7 @@ Public Class Form14_ShareForm
     ' Cloud Functions API呼び出し処理
     Private Async Function SaveCharacterDataAsync(jsonData As String, Optional existingId As String = Nothing) As Task(Of String)
         Try
-            Dim apiUrl As String = API_BASE_URL & SAVE_ENDPOINT
+            Dim apiUrl As String = My.Settings.ShareApiBaseUrl & SAVE_ENDPOINT
             Dim content As HttpContent
 
             ' The first upload posts the file as is; later ones wrap it as {"id", "data"}, which

@@ -212,12 +212,12 @@ Partial Public Class OperatorManagement
         Dim backupDirectory As String = IO.Path.Combine("..\userdata\", "backup", "old_" & DateTime.Now.ToString("yyyyMMddHHmmss"))
         ' バックアップディレクトリの作成
         IO.Directory.CreateDirectory(backupDirectory)
-        ' Only files directly in userdata are copied, so the backup folders are not. File.Copy
-        ' does not overwrite, so two saves within one second throw.
+        ' Only files directly in userdata are copied, so the backup folders are not. Two saves
+        ' within one second share a folder, and the later copy overwrites the earlier one.
         Dim files As String() = IO.Directory.GetFiles(dataDirectory)
         For Each filePath As String In files
             Dim backupFilePath As String = IO.Path.Combine(backupDirectory, IO.Path.GetFileName(filePath))
-            IO.File.Copy(filePath, backupFilePath)
+            IO.File.Copy(filePath, backupFilePath, True)
         Next
 
         '現在の状況を書き込む。
