@@ -24,6 +24,37 @@ Public Class CustomHeaderDataGridView
     End Sub
 
     ''' <summary>
+    ''' Mono sorts without raising SortCompare, so the orders that SortCompare handlers give were
+    ''' lost. After the base sort (which sets SortedColumn and SortOrder), the rows are ordered again
+    ''' through SortCompare, reversed when descending as on .NET; pairs no handler takes keep the
+    ''' base order.
+    ''' </summary>
+    Public Overrides Sub Sort(dataGridViewColumn As DataGridViewColumn, direction As ComponentModel.ListSortDirection)
+        MyBase.Sort(dataGridViewColumn, direction)
+        Dim sign As Integer = If(direction = ComponentModel.ListSortDirection.Descending, -1, 1)
+        Dim byHandlers = Comparer(Of DataGridViewRow).Create(
+            Function(a, b)
+                Dim args As New DataGridViewSortCompareEventArgs(dataGridViewColumn, a.Cells(dataGridViewColumn.Index).Value, b.Cells(dataGridViewColumn.Index).Value, a.Index, b.Index)
+                OnSortCompare(args)
+                Return If(args.Handled, sign * args.SortResult, 0)
+            End Function)
+        Dim ordered() As DataGridViewRow = Rows.Cast(Of DataGridViewRow)().OrderBy(Function(r) r, byHandlers).ToArray()
+        If ordered.SequenceEqual(Rows.Cast(Of DataGridViewRow)()) Then Return
+        Rows.Clear()
+        Rows.AddRange(ordered)
+    End Sub
+
+    ''' <summary>
+    ''' Mono makes the form's BindingContext on first use, which rebinds the grid and drops its
+    ''' current cell; a combo box cell uses it when its edit starts, so that first edit was lost.
+    ''' It is made here, before any edit.
+    ''' </summary>
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        If BindingContext Is Nothing Then Return
+    End Sub
+
+    ''' <summary>
     ''' Mono raises CellValidated from CommitEdit before it stores the edited value. The event is
     ''' then raised once the value is stored, so handlers read what was typed, as on .NET.
     ''' </summary>

@@ -113,6 +113,7 @@ Partial Public Class OperatorManagement
         If EventPlanEnableSw.Checked Then
             EventItemPlanStripMenu_Click()
         End If
+        SaveTimer.Start()
     End Sub
 
     '色設定

@@ -320,9 +320,9 @@ Partial Public Class OperatorManagement
 
         If OperatorGridView.Rows.Count <> 0 Then
             For i As Integer = 0 To OperatorGridView.Rows.Count - 1
-                ' Names are looked up by the code stored in each row, so rows already filtered or
-                ' sorted are renamed where they stand.
-                OperatorGridView.Rows(i).Cells(オペレータ.Index).Value = LanguageData(LangMode).opeNameLang(CStr(OperatorGridView.Rows(i).Cells(コード.Index).Value))
+                ' Names are looked up by each row's operator (defaultSort), so rows already filtered
+                ' or sorted are renamed where they stand.
+                OperatorGridView.Rows(i).Cells(オペレータ.Index).Value = LanguageData(LangMode).opeNameLang(operatorData(OperatorGridView.Rows(i).Cells(defaultSort.Index).Value).Code)
             Next
         End If
 

@@ -42,13 +42,28 @@ Public Module GridInput
     ''' </summary>
     Public Sub TypeIntoCell(grid As DataGridView, row As Integer, column As String, text As String)
         grid.Focus()
+        ' Scrolled into view first, as a user does before clicking.
+        If Not grid.Rows(row).Cells(column).Displayed Then grid.FirstDisplayedScrollingColumnIndex = grid.Columns(column).Index
         grid.CurrentCell = grid.Rows(row).Cells(column)
         grid.BeginEdit(True)
-        grid.EditingControl.Text = text
+        If TypeOf grid.EditingControl Is ComboBox Then
+            DirectCast(grid.EditingControl, ComboBox).SelectedItem = text
+        Else
+            grid.EditingControl.Text = text
+        End If
         grid.NotifyCurrentCellDirty(True)
         ' Enter and Tab end the edit before the selection moves.
         grid.EndEdit()
         grid.CurrentCell = grid.Rows(row).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible AndAlso c.Name <> column).Index)
         Application.DoEvents()
+    End Sub
+End Module
+
+Public Module GridClick
+    ''' <summary>A left click on a cell, as the grid reports it to its CellMouseClick handlers.</summary>
+    Public Sub RaiseCellClick(grid As DataGridView, row As Integer, column As String)
+        Dim col As Integer = grid.Columns(column).Index
+        Dim args As New DataGridViewCellMouseEventArgs(col, row, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {args})
     End Sub
 End Module
