@@ -143,6 +143,8 @@ Public Class Form10_EventPlan
                 End If
             Next
         Next
+        ' MateChange called directly leaves the recalculation to its caller.
+        mainform.CalcGroupChanged()
     End Sub
 
     ''' <summary>

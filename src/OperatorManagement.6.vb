@@ -154,7 +154,9 @@ Partial Public Class OperatorManagement
                 ' IDs 1 to 4 being in that order.
                 For cntb = 0 To mateCnt - 1
                     If (0 < mateAry(cntb)) Then
-                        If (cntb = mateNameIndex.Item(1)) Then
+                        If (SearchData.Rows(cntb).Cells(所持数.Index).Value >= mateAry(cntb)) Then
+                            ' Enough in stock: nothing is converted.
+                        ElseIf (cntb = mateNameIndex.Item(1)) Then
                             ' Item 1 is capped at the stock and the difference, doubled, moves to
                             ' item 2 (2000 = 2 × 1000). Example: need 5, hold 3, so 4 more of item
                             ' 2.

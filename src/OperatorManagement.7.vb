@@ -32,9 +32,9 @@ Partial Public Class OperatorManagement
                     Case 2
                         ' At elite 2, the exp and coin for elite 0 and elite 1 are counted in
                         ' full, up to the maximum level for this rarity. Elite 2 is counted only
-                        ' up to the current level.
+                        ' up to the current level. The promotion coin is in the elite materials.
                         exp = expData(0).Exp(MAXLEVEL(rare, 0)) + expData(1).Exp(MAXLEVEL(rare, 1)) + expData(2).Exp(userOpeLevel.Level)
-                        coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(MAXLEVEL(rare, 1)) + expData(2).Coin(userOpeLevel.Level) + ELITECOIN(rare, 0) + ELITECOIN(rare, 1)
+                        coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(MAXLEVEL(rare, 1)) + expData(2).Coin(userOpeLevel.Level)
                         For Each k As KeyValuePair(Of Long, Long) In operatorData(i).Elite(1)
                             ' Dictionary keys are used directly as array indexes, so they must lie
                             ' in 0..mateCnt-1.
@@ -45,7 +45,7 @@ Partial Public Class OperatorManagement
                         Next
                     Case 1
                         exp = expData(0).Exp(MAXLEVEL(rare, 0)) + expData(1).Exp(userOpeLevel.Level)
-                        coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(userOpeLevel.Level) + ELITECOIN(rare, 1)
+                        coin = expData(0).Coin(MAXLEVEL(rare, 0)) + expData(1).Coin(userOpeLevel.Level)
                         For Each k As KeyValuePair(Of Long, Long) In operatorData(i).Elite(1)
                             mateForms(k.Key) += k.Value
                         Next
@@ -332,6 +332,8 @@ Partial Public Class OperatorManagement
                         ' "1,234". Rows with zero use are rewritten unchanged.
                         MaterialGridView.Rows(i).Cells(所持数.Index).Value = $"{tmpCnt - UsedMateData(i):#,0}"
                     Next
+                    Call OpeView_Update()
+                    Call CalcGroupChanged()
                     '特訓時間・特訓完了予定時刻を入力時刻より算出
                     Dim bump As Double = 0
                     ' Base training time is 8, 16 or 24 hours for mastery 1, 2 or 3.
