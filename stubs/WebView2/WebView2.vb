@@ -49,7 +49,7 @@ Namespace Microsoft.Web.WebView2.WinForms
             End Get
             Set(value As Uri)
                 _source = value
-                AppendText("Navigate: " & value.ToString() & Environment.NewLine)
+                Text &= "Navigate: " & value.ToString() & Environment.NewLine
             End Set
         End Property
 
@@ -62,7 +62,7 @@ Namespace Microsoft.Web.WebView2.WinForms
         End Function
 
         Public Function ExecuteScriptAsync(script As String) As Task(Of String)
-            AppendText("Script: " & script & Environment.NewLine)
+            Text &= "Script: " & script & Environment.NewLine
             Return Task.FromResult("null")
         End Function
     End Class
