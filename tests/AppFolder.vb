@@ -51,6 +51,21 @@ Public Class AppFolder
         Return form
     End Function
 
+    ''' <summary>Starts the program in a new folder, runs the body and closes every form.</summary>
+    Public Shared Sub Run(body As Action(Of AppFolder, Arknights_GlowObjective.OperatorManagement), Optional userFiles As Dictionary(Of String, String) = Nothing)
+        Using folder As New AppFolder(userFiles)
+            Dim form = folder.Start()
+            Try
+                body(folder, form)
+            Finally
+                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot form).ToList()
+                    f.Dispose()
+                Next
+                If Not form.IsDisposed Then form.Close()
+            End Try
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.CurrentDirectory = previousDir
         Try

@@ -21,20 +21,9 @@ Public Class MainWindowTests
         Return String.Join(",", form.OperatorGridView.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("オペレータ").Value)))
     End Function
 
-    Private Shared Sub WithForm(body As Action(Of AppFolder, OperatorManagement), Optional userFiles As Dictionary(Of String, String) = Nothing)
-        Using folder As New AppFolder(userFiles)
-            Dim form = folder.Start()
-            Try
-                body(folder, form)
-            Finally
-                If Not form.IsDisposed Then form.Close()
-            End Try
-        End Using
-    End Sub
-
     <Fact>
     Public Sub EditOperator_ClampsStoresAndRecomputesNeedsAndRates()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      ' ☆4 at elite 0 caps at level 45.
                      TypeIntoCell(g, 3, "現在レベル", "99")
@@ -62,7 +51,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub TrustAndParadox_CommasStrippedSyncToAlternateAndClickFlips()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      TypeIntoCell(g, 2, "信頼度", "1,500")
                      Assert.Equal("1500", Cell(form, 2, "信頼度"))
@@ -80,7 +69,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub EditMaterial_NormalisesStockAndRatioAndSumsExp()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim m = form.MaterialGridView
                      TypeIntoCell(m, 0, "所持数", "12000")
                      Assert.Equal("12,000", Mate(form, 0, "所持数"))
@@ -100,7 +89,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub CalculationSwitches_GreyOutAndLeaveOutOperators()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      TypeIntoCell(g, 3, "目標昇進", "1")
                      Assert.Equal("2", Mate(form, 8, "必要数"))
@@ -119,7 +108,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Filter_SeveralCategoriesAtOnce_ThenReset()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Using AnswerDialogs(Sub(f)
                                              Dim filter = DirectCast(f, Form5_Filter)
                                              ' ☆5 and ☆6 ...
@@ -140,7 +129,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub GroupSelect_KeepsOnlyChosenGroupsAndTheirNeeds()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      TypeIntoCell(g, 3, "目標昇進", "1")
                      TypeIntoCell(g, 0, "グループ", "C")
@@ -159,7 +148,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Sort_GroupKeepsDashLastAndEliteLevelHighestFirst_ResetRestoresOrder()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      TypeIntoCell(g, 4, "グループ", "B")
                      TypeIntoCell(g, 6, "グループ", "A")
@@ -189,7 +178,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub BulkTargets_SetChosenFieldsOfChosenRarities_OnTargetOrCurrent()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      ' Targets of ☆4-☆6: elite 2 level 90 (clamped per rarity), skill 7.
                      Bulk(form, Sub(t)
                                     t.StartRare.SelectedIndex = 3
@@ -215,7 +204,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub SaveAndReload_WritesJsonWithBackupAndReadsItBack()
         Dim saved As New Dictionary(Of String, String)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      TypeIntoCell(form.OperatorGridView, 3, "目標昇進", "1")
                      TypeIntoCell(form.MaterialGridView, 8, "所持数", "1234")
                      form.SaveStripMenu.PerformClick()
@@ -228,7 +217,7 @@ Public Class MainWindowTests
                          saved(name) = File.ReadAllText(folder.UserFile(name))
                      Next
                  End Sub)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Assert.Equal(1S, Cell(form, 3, "目標昇進"))
                      Assert.Equal("1,234", Mate(form, 8, "所持数"))
                  End Sub, saved)
@@ -239,7 +228,7 @@ Public Class MainWindowTests
         Dim files As New Dictionary(Of String, String) From {
             {"ope.csv", "1.03" & vbLf & "A003,2,30,0,1,40,4,0,0,0,0,0,0,1,45,7,0,0,0,0,0" & vbLf},
             {"system.ini", "[system]" & vbLf & "Lang=1" & vbLf & "TrustSync=True" & vbLf}}
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Assert.Equal("ルネ", Cell(form, 3, "オペレータ"))
                      Assert.Equal("2", Cell(form, 3, "潜在"))
                      Assert.Equal("30", Cell(form, 3, "信頼度"))
@@ -252,7 +241,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Export_ShowsHaveAndNeedJsonOfPlannerMaterials()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      TypeIntoCell(form.OperatorGridView, 3, "目標昇進", "1")
                      Dim text As String = Nothing
                      Using AnswerDialogs(Sub(f)
@@ -277,7 +266,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ClearTargetsAndClearAll_AfterConfirmation()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      TypeIntoCell(g, 3, "現在スキル", "2")
                      TypeIntoCell(g, 3, "目標スキル", "4")
@@ -293,7 +282,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Language_SwitchesCaptionsHeadersAndNames_AlsoForUpgradeCodes()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.LangChange_Japanese.PerformClick()
                      Assert.Equal("ミラ・改", Cell(form, 1, "オペレータ"))
                      Assert.Equal("ミラ", Cell(form, 0, "オペレータ"))
@@ -309,7 +298,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ColumnFilter_HidesUncheckedColumns_AndKeepsThemHiddenAfterRestart()
         Dim saved As New Dictionary(Of String, String)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Using AnswerDialogs(Sub(f)
                                              DirectCast(f, Form9_ColumnFilter).ColumnCheckedList.SetItemChecked(1, False)
                                              f.DialogResult = DialogResult.OK
@@ -321,7 +310,7 @@ Public Class MainWindowTests
                      form.Close()
                      saved("system.json") = File.ReadAllText(folder.UserFile("system.json"))
                  End Sub)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Assert.False(form.OperatorGridView.Columns("信頼度").Visible)
                  End Sub, saved)
     End Sub
@@ -329,13 +318,13 @@ Public Class MainWindowTests
     <Fact>
     Public Sub WindowBounds_SavedWhenChosen_AndRestored()
         Dim saved As New Dictionary(Of String, String)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.SaveToAppSizePos.PerformClick()
                      form.SetBounds(40, 30, 1200, 500)
                      form.ExitStripMenu.PerformClick()
                      saved("system.json") = File.ReadAllText(folder.UserFile("system.json"))
                  End Sub)
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Assert.True(form.SaveToAppSizePos.Checked)
                      Assert.Equal(New Rectangle(40, 30, 1200, 500), form.Bounds)
                  End Sub, saved)
@@ -343,7 +332,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Information_ShowsTheBox()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim caption As String = Nothing
                      Using AnswerDialogs(Sub(f)
                                              caption = f.Text
@@ -357,7 +346,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ExitAndAutosave_WriteUserData()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Assert.True(form.SaveTimer.Enabled)
                      TypeIntoCell(form.OperatorGridView, 3, "目標昇進", "1")
                      form.SaveTimer.Interval = 50

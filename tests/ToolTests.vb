@@ -7,20 +7,6 @@ Imports Arknights_GlowObjective
 ''' </summary>
 Public Class ToolTests
 
-    Private Shared Sub WithForm(body As Action(Of AppFolder, OperatorManagement))
-        Using folder As New AppFolder()
-            Dim form = folder.Start()
-            Try
-                body(folder, form)
-            Finally
-                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot form).ToList()
-                    f.Dispose()
-                Next
-                If Not form.IsDisposed Then form.Close()
-            End Try
-        End Using
-    End Sub
-
     Private Shared Function Mate(form As OperatorManagement, row As Integer) As String
         Return CStr(form.MaterialGridView.Rows(row).Cells("所持数").Value)
     End Function
@@ -32,10 +18,6 @@ Public Class ToolTests
     ''' <summary>Runs a menu handler of the main form that a context menu item is wired to.</summary>
     Private Shared Sub ContextMenuItem(form As OperatorManagement, handler As String)
         GetType(OperatorManagement).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {form, EventArgs.Empty})
-    End Sub
-
-    Private Shared Sub RaiseGridEvent(grid As DataGridView, method As String, args As EventArgs)
-        GetType(DataGridView).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(grid, {args})
     End Sub
 
     Private Shared Sub DoubleClickCell(grid As DataGridView, row As Integer, column As String)
@@ -71,7 +53,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub NameSearch_StepsThroughMatchesAndWraps_EscapeCloses()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.OperatorNameSearchToolStripMenuItem.PerformClick()
                      Dim search = Opened(Of Form12_OpeNameSearch)()
                      search.UserText.Text = "Kest"
@@ -133,7 +115,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub CraftTable_ListsCraftablesByRarityWithIngredientsUnderThreeHeaderRows()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.CreateMaterialeTableForm.PerformClick()
                      Dim table = Opened(Of Form4_MaterialProcess)().CreateMaterialGridView
                      Assert.Equal(8, table.Rows.Count)
@@ -147,7 +129,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub GrowthRegister_SpendsMaterialsAndRaisesLevel_OrReportsShortage()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      TypeIntoCell(form.MaterialGridView, 5, "所持数", "999999")
                      TypeIntoCell(form.MaterialGridView, 16, "所持数", "0")
                      DoubleClickCell(form.OperatorGridView, 3, "オペレータ")
@@ -180,7 +162,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub MaterialRegister_ObtainsAndCrafts_OrReportsShortage()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.MaterialRegiterStripMenu.PerformClick()
                      Dim reg = Opened(Of Form7_MaterialRegister)()
                      Dim grid = reg.MaterialRegisterGridView
@@ -210,7 +192,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub UsedMaterials_TotalsWhatCurrentLevelsConsumed()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      TypeIntoCell(form.OperatorGridView, 3, "現在昇進", "1")
                      TypeIntoCell(form.OperatorGridView, 3, "現在スキル", "3")
                      form.UsedMaterialsStripMenuItem.PerformClick()
@@ -226,7 +208,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub PlannerPage_OpensWithCopyBar_CopyPutsJsonOnClipboard()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      form.PenguinStatisticsPageToolStripMenuItem.PerformClick()
                      Dim page = Opened(Of Form_Browser)()
                      Dim view = page.Controls.OfType(Of Microsoft.Web.WebView2.WinForms.WebView2)().Single()
@@ -240,7 +222,7 @@ Public Class ToolTests
 
     <Fact>
     Public Sub DepotAndWikiPages_OpenAndHandTheScreenshotScriptToTheBrowser()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim shot As String = Path.Combine(folder.App, "C:", "Users", "owner", "Pictures")
                      Directory.CreateDirectory(shot)
                      File.WriteAllBytes(Path.Combine(shot, "Screen.jpg"), {1, 2, 3})
@@ -249,7 +231,7 @@ Public Class ToolTests
                      Assert.Contains("base64,AQID", view.Text)
                      Assert.Equal("https://arkn.lolicon.app/#/depot", view.Source.ToString())
                      ' Wiki: right-click the name of an operator with a page number.
-                     RaiseGridEvent(form.OperatorGridView, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(form.OperatorGridView.Columns("オペレータ").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
+                     RaiseCellClick(form.OperatorGridView, 0, "オペレータ", MouseButtons.Right)
                      ContextMenuItem(form, "OperatorGridView_ContextMenuClick_Page")
                      view = Opened(Of Form_Browser)().Controls.OfType(Of Microsoft.Web.WebView2.WinForms.WebView2)().Single()
                      Assert.Equal("https://wiki3.jp/arknightsjp/page/101", view.Source.ToString())
@@ -258,10 +240,10 @@ Public Class ToolTests
 
     <Fact>
     Public Sub SkillTraining_RaisesMasterySpendsAndShowsFinishTime_OrChangesNothing()
-        WithForm(Sub(folder, form)
+        AppFolder.Run(Sub(folder, form)
                      Dim g = form.OperatorGridView
                      Dim rightClick = Sub(row As Integer)
-                                          RaiseGridEvent(g, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(g.Columns("現在特化1").Index, row, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
+                                          RaiseCellClick(g, row, "現在特化1", MouseButtons.Right)
                                       End Sub
                      rightClick(0)
                      Using AnswerDialogs(Sub(f)

@@ -60,10 +60,12 @@ Public Module GridInput
 End Module
 
 Public Module GridClick
-    ''' <summary>A left click on a cell, as the grid reports it to its CellMouseClick handlers.</summary>
-    Public Sub RaiseCellClick(grid As DataGridView, row As Integer, column As String)
-        Dim col As Integer = grid.Columns(column).Index
-        Dim args As New DataGridViewCellMouseEventArgs(col, row, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {args})
+    ''' <summary>Raises a grid event as the grid does for a user's click.</summary>
+    Public Sub RaiseGridEvent(grid As DataGridView, method As String, args As EventArgs)
+        GetType(DataGridView).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(grid, {args})
+    End Sub
+
+    Public Sub RaiseCellClick(grid As DataGridView, row As Integer, column As String, Optional button As MouseButtons = MouseButtons.Left)
+        RaiseGridEvent(grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, row, 5, 5, New MouseEventArgs(button, 1, 0, 0, 0)))
     End Sub
 End Module
