@@ -81,13 +81,7 @@ Partial Class OperatorManagement
     Private NeedTime As TimeSpan
     Private CurrentTime As TimeSpan
     ''' <summary>
-    ''' ReadOnly only fixes the array reference. The elements can still be overwritten, and that
-    ''' change would be seen by every instance because the table is Shared. Row 0 is all -1, so real
-    ''' lookups start at row 1.
-    ''' </summary>
-    Private Shared ReadOnly ELITECOIN(,) As Long = {{-1, -1}, {0, 0}, {0, 0}, {10000, 0}, {15000, 60000}, {20000, 120000}, {30000, 180000}}
-    ''' <summary>
-    ''' This table has the same row layout as ELITECOIN, with three columns per row. For example,
+    ''' This table has the same row layout as LoadOperatorData.ELITECOIN, with three columns per row. For example,
     ''' MAXLEVEL(4, 1) is 60 and MAXLEVEL(6, 2) is 90. Row 0 is all -1, so real lookups start at row
     ''' 1.
     ''' </summary>
