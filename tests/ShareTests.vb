@@ -58,27 +58,21 @@ Public Class ShareTests
 
     <Fact>
     Public Sub Share_WithServiceDown_ShowsErrorAndKeepsNoId()
-        Using folder As New AppFolder()
-            Dim form = folder.Start()
-            Try
-                Global.Arknights_GlowObjective.My.MySettings.Default("ShareApiBaseUrl") = $"http://127.0.0.1:{FreePort()}"
-                Dim share = OpenShareForm(form)
-                Dim status = share.Controls.OfType(Of Label)().Last()
-                Dim caption As String = Nothing
-                Using AnswerDialogs(Sub(f)
-                                        caption = f.Text
-                                        f.DialogResult = DialogResult.OK
-                                    End Sub)
-                    FindButton(share, "データを共有").PerformClick()
-                    PumpUntil(Function() status.Text = "エラーが発生しました。")
-                End Using
-                Assert.Equal("エラー", caption)
-                Assert.False(File.Exists(folder.UserFile("id.txt")))
-                share.Close()
-            Finally
-                form.Close()
-            End Try
-        End Using
+        AppFolder.Run(Sub(folder, form)
+                     Global.Arknights_GlowObjective.My.MySettings.Default("ShareApiBaseUrl") = $"http://127.0.0.1:{FreePort()}"
+                     Dim share = OpenShareForm(form)
+                     Dim status = share.Controls.OfType(Of Label)().Last()
+                     Dim caption As String = Nothing
+                     Using AnswerDialogs(Sub(f)
+                                             caption = f.Text
+                                             f.DialogResult = DialogResult.OK
+                                         End Sub)
+                         FindButton(share, "データを共有").PerformClick()
+                         PumpUntil(Function() status.Text = "エラーが発生しました。")
+                     End Using
+                     Assert.Equal("エラー", caption)
+                     Assert.False(File.Exists(folder.UserFile("id.txt")))
+                 End Sub)
     End Sub
 
 End Class
