@@ -70,6 +70,19 @@ Public Class CustomHeaderDataGridView
         MyBase.OnCellValidated(e)
     End Sub
 
+    ''' <summary>
+    ''' Mono parses typed text to the type of the value the cell holds, so a cell holding the
+    ''' Integer 100 refuses "1,500" or "abc"; .NET stores the text as typed when the column has no
+    ''' value type. Such a text box cell holds its value as text while it is edited.
+    ''' </summary>
+    Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
+        MyBase.OnCellBeginEdit(e)
+        Dim cell As DataGridViewCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
+        If TypeOf cell Is DataGridViewTextBoxCell AndAlso Columns(e.ColumnIndex).ValueType Is Nothing AndAlso cell.Value IsNot Nothing Then
+            cell.Value = cell.Value.ToString()
+        End If
+    End Sub
+
     '結合セルが掛かる列の既定ヘッダーは背景だけ描く
     Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
         If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso

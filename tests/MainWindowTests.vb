@@ -79,7 +79,12 @@ Public Class MainWindowTests
                      Assert.Equal("100%", Mate(form, 8, "加工割合"))
                      ' A material that can't be crafted keeps its ratio as typed.
                      TypeIntoCell(form.OperatorGridView, 3, "目標昇進", "1")
-                     TypeIntoCell(m, 8, "所持数", "0")
+                     ' Text that is not a plain number reaches the handler as typed, also in a fresh cell.
+                     TypeIntoCell(m, 8, "所持数", "1,500")
+                     Assert.Equal("1,500", Mate(form, 8, "所持数"))
+                     Assert.Equal("1,498", Mate(form, 8, "余り"))
+                     TypeIntoCell(m, 8, "所持数", "abc")
+                     Assert.Equal("0", Mate(form, 8, "所持数"))
                      ' 2 Ore Block short, crafted at 100% from 8 Ore Chunk.
                      Assert.Equal("0", Mate(form, 8, "不足数"))
                      Assert.Equal("8", Mate(form, 7, "加工反映"))
