@@ -436,9 +436,8 @@ Partial Public Class OperatorManagement
                     groupDic.Add(CStr(Idx + 1), CShort(Idx + 1))
                 Next
 
-                ' The operator code is read from grid row order, so the grid must have at least
-                ' opeCnt rows.
-                For Idx As Long = 0 To opeCnt - 1
+                ' The operator code is read from each row the grid holds (fewer while filtered).
+                For Idx As Long = 0 To OperatorGridView.Rows.Count - 1
 
                     Dim OpeCode As Long = CLng(OperatorGridView.Rows(CInt(Idx)).Cells(defaultSort.Index).Value)
 

@@ -203,6 +203,17 @@ Public Class MainWindowTests
                                 End Sub)
                      Assert.Equal(1S, Cell(form, 4, "現在昇進"))
                      Assert.Equal(0S, Cell(form, 3, "現在昇進"))
+                     ' With a filter on, the rows shown are set.
+                     Using AnswerDialogs(Sub(f)
+                                             Dim filter = DirectCast(f, Form5_Filter)
+                                             filter.RarityCheckList.SetItemChecked(filter.RarityCheckList.Items.Count - 1, True)
+                                             f.DialogResult = DialogResult.OK
+                                         End Sub)
+                         form.OperatorFilterButton.PerformClick()
+                     End Using
+                     Bulk(form, Sub(t) t.StartRare.SelectedIndex = 0)
+                     Assert.Equal("Pom", Names(form))
+                     Assert.Equal(30S, Cell(form, 0, "目標レベル"))
                  End Sub)
     End Sub
 
