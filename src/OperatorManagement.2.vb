@@ -235,6 +235,7 @@ Partial Public Class OperatorManagement
                             ' Expects four comma-separated values. Fewer than four throws an index
                             ' error, and a non-numeric value leaves that field unchanged.
                             Dim Wins() As String = Split(Rec(1), ",")
+                            toolSysRec.WindowPosition = New WindowPosition
                             If IsNumeric(Wins(0)) Then
                                 toolSysRec.WindowPosition.Left = Wins(0)
                             End If

@@ -243,7 +243,7 @@ Public Class MainWindowTests
     Public Sub Reload_FromOlderOpeCsvAndSystemIni_WhenNoJson()
         Dim files As New Dictionary(Of String, String) From {
             {"ope.csv", "1.03" & vbLf & "A003,2,30,0,1,40,4,0,0,0,0,0,0,1,45,7,0,0,0,0,0" & vbLf},
-            {"system.ini", "[system]" & vbLf & "Lang=1" & vbLf & "TrustSync=True" & vbLf}}
+            {"system.ini", "[system]" & vbLf & "Lang=1" & vbLf & "TrustSync=True" & vbLf & "Window=10,20,1200,600" & vbLf}}
         AppFolder.Run(Sub(folder, form)
                      Assert.Equal("ルネ", Cell(form, 3, "オペレータ"))
                      Assert.Equal("2", Cell(form, 3, "潜在"))
@@ -252,6 +252,7 @@ Public Class MainWindowTests
                      Assert.Equal(40S, Cell(form, 3, "現在レベル"))
                      Assert.Equal(45S, Cell(form, 3, "目標レベル"))
                      Assert.True(form.TrustSyncSw.Checked)
+                     Assert.Equal(New Rectangle(10, 20, 1200, 600), form.Bounds)
                  End Sub, files)
     End Sub
 
