@@ -255,6 +255,7 @@ Public Class Form10_EventPlan
             RegisterEvList.Remove(delName)
             Me.Controls.Remove(delBtn)
             Me.MaximumSize = New Size(Me.Width - evWidth, 1800)
+            If EventPlanEnableSw.Checked Then Calc_HaveTotal()
         End If
     End Sub
 

@@ -239,6 +239,9 @@ Partial Public Class OperatorManagement
         'イベントプランを保存
         If EventPlanForm.EventPlanGridView.Columns.Count > 4 Then
             EventPlanForm.SaveEventPlan()
+        Else
+            ' With no event left, a plan saved before would bring deleted events back.
+            System.IO.File.Delete(Config.Userevitemcsv)
         End If
 
         ' After this the JSON written above is the only operator source. UserDataInput also reads

@@ -99,14 +99,21 @@ Public Class ToolTests
                 Assert.Equal("100", Mate(form, 8))
                 Assert.Equal("98", form.MaterialGridView.Rows(8).Cells("余り").Value)
                 form.Close()
+                plan.Dispose()
                 form = folder.Start()
+                form.EventItemPlanStripMenu.PerformClick()
                 plan = Opened(Of Form10_EventPlan)()
                 Assert.Equal("1,500", plan.EventPlanGridView.Rows(7).Cells("Summer").Value)
-                ' Delete the event after its confirmation.
+                ' Delete the event after its confirmation: the stock drops back and the save keeps
+                ' no plan.
+                plan.EventPlanEnableSw.Checked = True
                 Using AnswerDialogs(Sub(f) f.DialogResult = DialogResult.OK)
                     plan.Controls.OfType(Of Button)().Single(Function(b) b.Name = "EvDelSummer").PerformClick()
                 End Using
                 Assert.Equal(4, plan.EventPlanGridView.Columns.Count)
+                Assert.Equal("100", Mate(form, 8))
+                form.SaveStripMenu.PerformClick()
+                Assert.False(File.Exists(folder.UserFile("evitem.csv")))
             Finally
                 form.Close()
             End Try
