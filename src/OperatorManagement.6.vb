@@ -410,6 +410,7 @@ Partial Public Class OperatorManagement
                 InputData.Rows.Item(i).Cells(5).Value = resultLabel
             End If
         Next
+        CalcGroupChanged(Nothing, Nothing)
     End Sub
 
 End Class

@@ -187,6 +187,7 @@ Public Class ToolTests
                      Assert.Equal("90", Mate(form, 12))
                      Assert.Equal("95", Mate(form, 11))
                      Assert.Equal("102", Mate(form, 6))
+                     Assert.Equal("90", form.MaterialGridView.Rows(12).Cells("余り").Value)
                      ' Crafting 50 more needs 100 Refined Alloy; only 90 are left.
                      DoubleClickCell(form.MaterialGridView, 16, "MaterialName")
                      TypeIntoCell(grid, 3, "手段", "加工")
