@@ -10,12 +10,12 @@ Public Class Form8_UsedMaterial
     End Sub
 
     ''' <summary>
-    ''' Fills one row per index from 4 to UBound-1; for example, UBound 20 shows indices 4 to 19,
-    ''' sixteen rows.
+    ''' Fills one row per index from 4 to UBound, the last material; for example, UBound 20 shows
+    ''' indices 4 to 20, seventeen rows.
     ''' </summary>
     Public Sub ShowForm(ByRef usedMaterials() As Long)
         Dim row As Long
-        Dim TotalCell As Long = UBound(usedMaterials) - 1
+        Dim TotalCell As Long = UBound(usedMaterials)
         UsedMaterialsGridView.Rows.Clear()
         For i = 4 To TotalCell
             UsedMaterialsGridView.Rows.Add()

@@ -211,6 +211,13 @@ Public Class ToolTests
                      ' Elite 0 to level 45, promotion coin 15,000 (all at level 1 otherwise).
                      Assert.Equal("18,300", total("Coin"))
                      Assert.Equal("10,340", total("EXP"))
+                     ' The last material is listed too.
+                     TypeIntoCell(form.OperatorGridView, 0, "現在昇進", "2")
+                     TypeIntoCell(form.OperatorGridView, 0, "現在モジュールX", "1")
+                     form.UsedMaterialsStripMenuItem.PerformClick()
+                     used = Opened(Of Form8_UsedMaterial)().UsedMaterialsGridView
+                     Assert.Equal("Module Data", used.Rows(used.Rows.Count - 1).Cells(0).Value)
+                     Assert.Equal("1", total("Module Data"))
                  End Sub)
     End Sub
 
