@@ -54,12 +54,11 @@ Public Class Form14_ShareForm
         urlLinkLabel = New LinkLabel() With {
             .Text = "",
             .Location = New Point(30, 100),
-            .Size = New Size(430, 30),
+            .Size = New Size(430, 17),
             .LinkColor = Color.FromArgb(74, 144, 226),
             .ActiveLinkColor = Color.LightBlue,
             .BackColor = Color.FromArgb(51, 51, 51),
             .TextAlign = ContentAlignment.MiddleLeft,
-            .Padding = New Padding(5, 0, 0, 0),
             .BorderStyle = BorderStyle.FixedSingle,
             .LinkBehavior = LinkBehavior.HoverUnderline
         }

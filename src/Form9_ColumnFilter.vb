@@ -1,11 +1,11 @@
 ''' <summary>
-''' Dialog that lists 22 table columns, all checked by default, with codes 0 to 21 in list order so
+''' Dialog that lists 24 table columns, all checked by default, with codes 0 to 23 in list order so
 ''' that item index equals code.
 ''' </summary>
 Public Class Form9_ColumnFilter
     Private ReadOnly langData As LanguageData
     ''' <summary>
-    ''' Set after the first Load; without it a repeated Load would append a second copy of all 22
+    ''' Set after the first Load; without it a repeated Load would append a second copy of all 24
     ''' items.
     ''' </summary>
     Private actFlg As Boolean
@@ -58,7 +58,7 @@ Public Class Form9_ColumnFilter
             ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & "S2" & langData.systemLang(28), 12), True)
             ColumnCheckedList.Items.Add(New CustomListItem(curLang & "S3" & langData.systemLang(28), 13), True)
             ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & "S3" & langData.systemLang(28), 14), True)
-            ' Captions here end in the literal X, Y or D after entry 29, paired as current then
+            ' Captions here end in the literal X, Y, D or A after entry 29, paired as current then
             ' target.
             ColumnCheckedList.Items.Add(New CustomListItem(curLang & langData.systemLang(29) & "X", 15), True)
             ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & langData.systemLang(29) & "X", 16), True)
@@ -66,7 +66,9 @@ Public Class Form9_ColumnFilter
             ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & langData.systemLang(29) & "Y", 18), True)
             ColumnCheckedList.Items.Add(New CustomListItem(curLang & langData.systemLang(29) & "D", 19), True)
             ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & langData.systemLang(29) & "D", 20), True)
-            ColumnCheckedList.Items.Add(New CustomListItem(langData.systemLang(30), 21), True)
+            ColumnCheckedList.Items.Add(New CustomListItem(curLang & langData.systemLang(29) & "A", 21), True)
+            ColumnCheckedList.Items.Add(New CustomListItem(tgtLang & langData.systemLang(29) & "A", 22), True)
+            ColumnCheckedList.Items.Add(New CustomListItem(langData.systemLang(30), 23), True)
 
             actFlg = True
         End If

@@ -294,9 +294,9 @@ Partial Public Class OperatorManagement
                 ' give flg = 5, which shows 潜在 and the column two after it.
                 flg = flg Or (1 << checkItem.code)
             Next
-            ' Only bits 0 to 21 are tested, so codes of 22 or more have no effect. The 22 columns
-            ' must sit next to each other, starting at 潜在.
-            For i As Integer = 0 To 21 Step 1
+            ' Bits 0 to 23 are tested. The 24 columns must sit next to each other, starting at
+            ' 潜在.
+            For i As Integer = 0 To 23 Step 1
                 If ((flg) And (1 << i)) > 0 Then
                     OperatorGridView.Columns(潜在.Index + i).Visible = True
                 Else

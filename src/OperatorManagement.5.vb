@@ -317,6 +317,8 @@ Partial Public Class OperatorManagement
         MaterialGridView.Columns(加工反映.Index).HeaderText = LangData(42)
         MaterialGridView.Columns(不足数.Index).HeaderText = LangData(43)
         MaterialGridView.Columns(余り.Index).HeaderText = LangData(44)
+        ' Mono does not repaint a header whose text changed.
+        MaterialGridView.Invalidate()
 
         If OperatorGridView.Rows.Count <> 0 Then
             For i As Integer = 0 To OperatorGridView.Rows.Count - 1

@@ -464,7 +464,7 @@ Partial Class OperatorManagement
         '
         Me.GlobalServer.Location = New System.Drawing.Point(113, 48)
         Me.GlobalServer.Name = "GlobalServer"
-        Me.GlobalServer.Size = New System.Drawing.Size(80, 12)
+        Me.GlobalServer.Size = New System.Drawing.Size(80, 14)
         Me.GlobalServer.TabIndex = 2
         Me.GlobalServer.Text = "Global Server :"
         Me.GlobalServer.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -473,7 +473,7 @@ Partial Class OperatorManagement
         '
         Me.ChinaServer.Location = New System.Drawing.Point(113, 66)
         Me.ChinaServer.Name = "ChinaServer"
-        Me.ChinaServer.Size = New System.Drawing.Size(80, 12)
+        Me.ChinaServer.Size = New System.Drawing.Size(80, 14)
         Me.ChinaServer.TabIndex = 2
         Me.ChinaServer.Text = "China Server :"
         Me.ChinaServer.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -547,7 +547,7 @@ Partial Class OperatorManagement
         '
         Me.PossRate.Location = New System.Drawing.Point(131, 29)
         Me.PossRate.Name = "PossRate"
-        Me.PossRate.Size = New System.Drawing.Size(139, 12)
+        Me.PossRate.Size = New System.Drawing.Size(139, 14)
         Me.PossRate.TabIndex = 2
         Me.PossRate.Text = "Operator Possession Rate"
         Me.PossRate.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -575,7 +575,7 @@ Partial Class OperatorManagement
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(278, 49)
+        Me.Label4.Location = New System.Drawing.Point(281, 49)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(15, 12)
         Me.Label4.TabIndex = 2
@@ -585,7 +585,7 @@ Partial Class OperatorManagement
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(278, 67)
+        Me.Label6.Location = New System.Drawing.Point(281, 67)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(15, 12)
         Me.Label6.TabIndex = 2

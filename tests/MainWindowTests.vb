@@ -307,28 +307,45 @@ Public Class MainWindowTests
                      Assert.Equal("素材名", form.MaterialGridView.Columns("MaterialName").HeaderText)
                      Assert.Equal("結晶核", Mate(form, 16, "MaterialName"))
                      Assert.Contains(form.OperatorGridView.HeaderCells, Function(c) c.Text = "昇進")
+                     ' Captions fit their text as drawn; the "%)" labels leave the rates uncovered.
+                     For Each caption In {form.PossRate, form.GlobalServer, form.ChinaServer}
+                         Assert.True(caption.Height >= TextRenderer.MeasureText(caption.Text, caption.Font).Height, caption.Name)
+                     Next
+                     Assert.True(form.GrobalRate.Right <= form.Label4.Left AndAlso form.ChinaRate.Right <= form.Label6.Left)
+                     ' The material grid is repainted from its top edge, headers included, at once.
+                     Dim settled As DateTime = DateTime.Now.AddSeconds(1)
+                     PumpUntil(Function() DateTime.Now > settled)
+                     Dim headerPainted As Boolean
+                     AddHandler form.MaterialGridView.Paint, Sub(s, e) headerPainted = headerPainted OrElse e.ClipRectangle.Top = 0
                      form.LangChange_Chinese.PerformClick()
+                     Application.DoEvents()
+                     Assert.True(headerPainted)
                      Assert.Equal("米拉·改", Cell(form, 1, "オペレータ"))
                  End Sub)
     End Sub
+
+    Private Shared Function Hidden(form As OperatorManagement) As String()
+        Return form.OperatorGridView.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Index >= form.潜在.Index AndAlso Not c.Visible).Select(Function(c) c.Name).ToArray()
+    End Function
 
     <Fact>
     Public Sub ColumnFilter_HidesUncheckedColumns_AndKeepsThemHiddenAfterRestart()
         Dim saved As New Dictionary(Of String, String)
         AppFolder.Run(Sub(folder, form)
+                     ' Current Module A (code 21) and Group (code 23).
                      Using AnswerDialogs(Sub(f)
-                                             DirectCast(f, Form9_ColumnFilter).ColumnCheckedList.SetItemChecked(1, False)
+                                             DirectCast(f, Form9_ColumnFilter).ColumnCheckedList.SetItemChecked(21, False)
+                                             DirectCast(f, Form9_ColumnFilter).ColumnCheckedList.SetItemChecked(23, False)
                                              f.DialogResult = DialogResult.OK
                                          End Sub)
                          form.ColumnDisplayFilter.PerformClick()
                      End Using
-                     Assert.False(form.OperatorGridView.Columns("信頼度").Visible)
-                     Assert.True(form.OperatorGridView.Columns("潜在").Visible)
+                     Assert.Equal({"現在モジュールA", "グループ"}, Hidden(form))
                      form.Close()
                      saved("system.json") = File.ReadAllText(folder.UserFile("system.json"))
                  End Sub)
         AppFolder.Run(Sub(folder, form)
-                     Assert.False(form.OperatorGridView.Columns("信頼度").Visible)
+                     Assert.Equal({"現在モジュールA", "グループ"}, Hidden(form))
                  End Sub, saved)
     End Sub
 

@@ -38,6 +38,8 @@ Public Class ShareTests
 
                 Dim id As String = File.ReadAllText(folder.UserFile("id.txt"))
                 Assert.EndsWith("?d=" & id, link.Text)
+                ' One line high and with no inset, as Mono draws a link's text whole.
+                Assert.True(link.Height <= link.PreferredHeight AndAlso link.Padding.Left = 0)
                 Assert.Contains("""Code"": ""A001""", File.ReadAllText(Path.Combine(store, id & ".json")))
 
                 ' Edit an operator, save, share again: same id, stored data replaced.
