@@ -149,14 +149,14 @@ Public Class Form10_EventPlan
 
     ''' <summary>
     ''' Setting Checked below raises CheckedChanged again on both forms. The shared flag stops that
-    ''' re-entry, and it is cleared here whichever path ran.
+    ''' re-entry, and only the call that set it clears it.
     ''' </summary>
     Private Sub EventPlanEnable_CheckedChanged() Handles EventPlanEnableSw.CheckedChanged
         If mainform.eventPlanEventUpdating = False Then
             mainform.eventPlanEventUpdating = True
             EventPlanEnable_Changing(EventPlanEnableSw.Checked)
+            mainform.eventPlanEventUpdating = False
         End If
-        mainform.eventPlanEventUpdating = False
     End Sub
     Public Sub EventPlanEnable_Changing(sw As Boolean)
         Dim sKey As String
@@ -207,10 +207,10 @@ Public Class Form10_EventPlan
 
     Private Sub EventPlanSetting_Click(sender As Object, e As EventArgs) Handles AddEventButton.Click
         Dim eventName As String = InputBox("Event Name?", "Add Event", "", Location.X + 100, Location.Y + 30)
-        If eventName = "" Then
+        If eventName = "" OrElse eventName.Contains(",") Then
         Else
             ' The name is both the column key and the button name, so duplicates and an empty or
-            ' cancelled input are ignored.
+            ' cancelled input are ignored. A comma would split the name in evitem.csv.
             If RegisterEvList.ContainsKey(eventName) Then
             Else
                 AddEventPlan(eventName)
@@ -254,6 +254,10 @@ Public Class Form10_EventPlan
             EventPlanGridView.Columns.Remove(delName)
             RegisterEvList.Remove(delName)
             Me.Controls.Remove(delBtn)
+            ' The Del buttons of later events move left with their columns.
+            For Each laterBtn In Me.Controls.OfType(Of Button)().Where(Function(b) b.Name.StartsWith("EvDel") AndAlso b.Left > delBtn.Left)
+                laterBtn.Left -= evWidth
+            Next
             Me.MaximumSize = New Size(Me.Width - evWidth, 1800)
             If EventPlanEnableSw.Checked Then Calc_HaveTotal()
         End If

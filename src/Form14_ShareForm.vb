@@ -11,9 +11,14 @@ Imports Newtonsoft.Json.Linq
 Public Class Form14_ShareForm
 
     ''' <summary>
-    ''' One client serves every upload made from this form.
+    ''' One client serves every upload made from this form, and goes with it.
     ''' </summary>
     Private ReadOnly _httpClient As New HttpClient()
+
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then _httpClient.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
 
     ' Cloud Functions API (the base address is the ShareApiBaseUrl setting)
     Private Const SAVE_ENDPOINT As String = "/saveCharacterDataHttp"
@@ -157,6 +162,7 @@ Public Class Form14_ShareForm
         Try
             If Not File.Exists(Config.Useropejson) Then
                 MessageBox.Show("ユーザーデータファイルが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                statusLabel.Text = "エラーが発生しました。"
                 Return
             End If
             Dim jsonContent As String = File.ReadAllText(Config.Useropejson)

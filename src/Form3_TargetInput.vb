@@ -54,12 +54,12 @@ Public Class Form3_TargetInput
     End Sub
 
     ''' <summary>
-    ''' Clamps only when focus leaves the box. Empty text becomes the minimum, and the range is 0 to
-    ''' 2.
+    ''' Clamps only when focus leaves the box. Empty or non-numeric text becomes the minimum, and the
+    ''' range is 0 to 2.
     ''' </summary>
     Private Sub TgtElite_TextChanged(sender As Object, e As EventArgs) Handles TgtElite.LostFocus
         With TgtElite
-            If .Text = "" Then
+            If Not IsNumeric(.Text) Then
                 .Text = 0
             End If
             If .Text < 0 Then
@@ -72,7 +72,7 @@ Public Class Form3_TargetInput
 
     Private Sub TgtLevel_TextChanged(sender As Object, e As EventArgs) Handles TgtLevel.LostFocus
         With TgtLevel
-            If .Text = "" Then
+            If Not IsNumeric(.Text) Then
                 .Text = 1
             End If
             If .Text < 1 Then
@@ -85,7 +85,7 @@ Public Class Form3_TargetInput
 
     Private Sub TgtSkill_TextChanged(sender As Object, e As EventArgs) Handles TgtSkill.LostFocus
         With TgtSkill
-            If .Text = "" Then
+            If Not IsNumeric(.Text) Then
                 .Text = 1
             End If
             If .Text < 1 Then
@@ -98,7 +98,7 @@ Public Class Form3_TargetInput
 
     Private Sub TgtSkillSpecial_TextChanged(sender As Object, e As EventArgs) Handles TgtSkill1.LostFocus, TgtSkill2.LostFocus, TgtSkill3.LostFocus
         With DirectCast(sender, TextBox)
-            If .Text = "" Then
+            If Not IsNumeric(.Text) Then
                 .Text = 0
             End If
             If .Text < 0 Then
@@ -111,7 +111,7 @@ Public Class Form3_TargetInput
 
     Private Sub Module_TextChanged(sender As Object, e As EventArgs) Handles TgtModuleX.LostFocus, TgtModuleY.LostFocus, TgtModuleD.LostFocus, TgtModuleA.LostFocus
         With sender
-            If .Text = "" Then
+            If Not IsNumeric(.Text) Then
                 .Text = 0
             End If
             If .Text < 0 Then

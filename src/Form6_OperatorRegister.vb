@@ -42,13 +42,13 @@ Partial Public Class Form6_OperatorRegister
             Dim layers As New List(Of String)
             AddStep(opeData, layers)
             ' When no step is valid for the operator, the cell keeps the column's full list of ten
-            ' steps.
+            ' steps and no step is chosen.
             If layers.Count > 0 Then
                 CType(.Cells(ステップ.Index), DataGridViewComboBoxCell).Items.Clear()
                 CType(.Cells(ステップ.Index), DataGridViewComboBoxCell).Items.AddRange(layers.ToArray)
+                .Cells(ステップ.Index).Value = layers(0)
             End If
 
-            .Cells(ステップ.Index).Value = layers(0)
             .Cells(レベル.Index).Value = 1
             .Cells(行削除.Index).Value = "Delete"
             .Cells(登録済みフラグ.Index).Value = False

@@ -18,10 +18,9 @@ Public Class Form8_UsedMaterial
         Dim TotalCell As Long = UBound(usedMaterials)
         UsedMaterialsGridView.Rows.Clear()
         For i = 4 To TotalCell
-            UsedMaterialsGridView.Rows.Add()
-            ' Minus 2 skips the new-row placeholder, which stays until Load turns
-            ' AllowUserToAddRows off.
-            row = UsedMaterialsGridView.Rows.Count - 2
+            ' Add returns the new row's index, with or without the new-row placeholder that stays
+            ' until Load turns AllowUserToAddRows off.
+            row = UsedMaterialsGridView.Rows.Add()
             UsedMaterialsGridView.Rows(row).Cells(素材名.Index).Value = mainform.LanguageData(mainform.LangMode).mateNameLang(mainform.mateIndexName(i))
             UsedMaterialsGridView.Rows(row).Cells(素材数.Index).Value = $"{String.Format("{0:#,0}", usedMaterials(i))}"
             ' Rarity is offset by one into ItemRarity.

@@ -71,10 +71,10 @@ Public Class GitHubFileUpdater
             End If
             If File.Exists(LastCheckFilePath) Then
                 ' Stores pushed_at as the write time so the next run's comparison uses the
-                ' repository time.
-                File.SetLastWriteTime(LastCheckFilePath, LastUpdateDate)
+                ' repository time; a failed lookup leaves the marker as it is.
+                If LastUpdateDate <> Nothing Then File.SetLastWriteTime(LastCheckFilePath, LastUpdateDate)
             Else
-                File.Create(LastCheckFilePath)
+                File.Create(LastCheckFilePath).Dispose()
             End If
         End If
         Return UpdateCheck
@@ -90,9 +90,9 @@ Public Class GitHubFileUpdater
             If commitsResponse.IsSuccessStatusCode Then
                 commitsJson = commitsResponse.Content.ReadAsStringAsync().Result
                 lastCommit = JObject.Parse(commitsJson)
-                ' pushed_at is ISO 8601 UTC; Date.Parse turns it into local time, matching
+                ' pushed_at is ISO 8601 UTC; it is turned into local time, matching
                 ' GetLastWriteTime.
-                lastRepositoryUpdateTimestamp = Date.Parse(lastCommit("pushed_at").ToString)
+                lastRepositoryUpdateTimestamp = lastCommit("pushed_at").ToObject(Of Date)().ToLocalTime()
                 Return lastRepositoryUpdateTimestamp
             Else
                 Throw New Exception("GitHub APIの呼び出しでエラーが発生しました。")

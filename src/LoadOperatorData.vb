@@ -29,15 +29,15 @@ Public Class LoadOperatorData
                 .Race = arraySplited(5)
                 .Faction = arraySplited(6)
                 .Place = arraySplited(7)
-                ' ParseExact throws unless the text fits the format. With no provider given, "/"
-                ' means the current culture's date separator.
-                .AddDate = Date.ParseExact(arraySplited(8), dateTimeOption, Nothing)
+                ' ParseExact throws unless the text fits the format. The invariant culture keeps "/"
+                ' a slash and the calendar Gregorian, whatever the system's culture.
+                .AddDate = Date.ParseExact(arraySplited(8), dateTimeOption, Globalization.CultureInfo.InvariantCulture)
                 ' An empty column 9 leaves AddDateForGlobal at its default.
                 Select Case (arraySplited(9))
                     Case ""
 
                     Case Else
-                        .AddDateForGlobal = Date.ParseExact(arraySplited(9), dateTimeOption, Nothing)
+                        .AddDateForGlobal = Date.ParseExact(arraySplited(9), dateTimeOption, Globalization.CultureInfo.InvariantCulture)
                 End Select
                 .Alr_ModuleX = arraySplited(11)
                 .Alr_ModuleY = arraySplited(12)

@@ -80,11 +80,13 @@ Public Class OperatorLevel
                 _elite = value
                 ' A lower cap trims the level directly in the field, so only an Elite notification
                 ' is raised and listeners must reread Level. Example: rarity 4 at elite 2, level
-                ' 70, dropped to elite 1 becomes level 60.
+                ' 70, dropped to elite 1 becomes level 60. Skill is set again so that its own cap
+                ' for the new elite applies, with its own notification.
                 Dim mlv As Integer = MAXLEVEL(Rarity, Elite)
                 If _level > mlv Then
                     _level = mlv
                 End If
+                Skill = _skill
                 OnPropertyChanged
             End If
         End Set

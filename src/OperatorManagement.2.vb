@@ -92,7 +92,7 @@ Partial Public Class OperatorManagement
                 If {1, 2, 3, 4}.Contains(CInt(mateData(matSort).ID)) Then
                     Assign(useColor.NotCoveredColor, .Cells(必要数.Index).Style.BackColor, .Cells(加工反映.Index).Style.BackColor, .Cells(不足数.Index).Style.BackColor, .Cells(余り.Index).Style.BackColor)
                 Else
-                    Assign(0, .Cells(必要数.Index).Value, .Cells(加工反映.Index).Value, .Cells(不足数.Index).Value, .Cells(余り.Index).Style.BackColor)
+                    Assign(0, .Cells(必要数.Index).Value, .Cells(加工反映.Index).Value, .Cells(不足数.Index).Value, .Cells(余り.Index).Value)
                 End If
             End With
         Next

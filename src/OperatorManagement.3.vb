@@ -535,8 +535,8 @@ Partial Public Class OperatorManagement
                     For cMate As Long = 0 To mateCnt - 1
                         operatorData(iCnt).LackMaterial(cMate) += OperatorLack.LackModuleX(cMate)
                     Next
-                    Done = True
                 End If
+                Done = True
             End If
             If Not OperatorLack.IsCompleteModuleY Then
                 LakStr &= OperatorLack.LackModuleYText & vbNewLine & vbNewLine

@@ -39,7 +39,7 @@ Partial Public Class OperatorManagement
         '所持数
         If colInd = 所持数.Index Then
             ' Owned counts are normalised only while the event plan switch is off.
-            If Not EventPlanForm.EventPlanEnableSw.CheckState Then
+            If Not EventPlanForm.EventPlanEnableSw.Checked Then
                 If Not IsNumeric(ProcPosStr) Then
                     ProcPosStr = CStr(0)
                 End If
@@ -162,7 +162,7 @@ Partial Public Class OperatorManagement
             End If
 
             If operatorData(CInt(tmpcode)).ValidModuleDataA Then
-                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleD Then
+                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleA Then
                     OperatorGridView.Rows(rowOpe).Cells(現在モジュールA.Index).Style.BackColor = useStyle.OutOfCalc
                     OperatorGridView.Rows(rowOpe).Cells(目標モジュールA.Index).Style.BackColor = useStyle.OutOfCalc
                 Else
@@ -579,8 +579,10 @@ Partial Public Class OperatorManagement
                         rect.Y -= 1
 
 
-                        .Graphics.FillRectangle(New SolidBrush(.CellStyle.BackColor), rect)
-                        .Graphics.DrawRectangle(New Pen(g.GridColor), rect)
+                        Using brush As New SolidBrush(.CellStyle.BackColor), pen As New Pen(g.GridColor)
+                            .Graphics.FillRectangle(brush, rect)
+                            .Graphics.DrawRectangle(pen, rect)
+                        End Using
 
                         TextRenderer.DrawText(.Graphics, .FormattedValue.ToString(), .CellStyle.Font,
                         rect, .CellStyle.ForeColor,

@@ -61,8 +61,8 @@ Partial Public Class OperatorManagement
                     selectFlag = selectFlag Or CHK_PLACE
                 Next
                 For Each Possession As Form5_Filter.CustomListItem In .PossessionCheckedList.CheckedItems
-                    ' Code "0" and the other code feed separate bits. Each operator can earn at
-                    ' most one of the two, depending on its state.
+                    ' Code "0" and the other code feed separate bits. Each operator matches at
+                    ' most one of the two, and then earns every bit of the pair that was checked.
                     If Possession.Code = "0" Then
                         SelectData(4).Add(Possession.Code, Possession.Code)
                         selectFlag = selectFlag Or CHK_POTENTIAL
@@ -124,21 +124,21 @@ Partial Public Class OperatorManagement
                         ' Only whether the option was checked matters here, so the collection's
                         ' Count stands in for a key lookup.
                         If userOperatorLevel(i).Potential > 0 Then
-                            If SelectData(4).Count <> 0 Then chkFlag = chkFlag Or CHK_POTENTIAL
+                            If SelectData(4).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_POTENTIAL Or CHK_NOT_POTENTIAL))
                         Else
-                            If SelectData(5).Count <> 0 Then chkFlag = chkFlag Or CHK_NOT_POTENTIAL
+                            If SelectData(5).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_POTENTIAL Or CHK_NOT_POTENTIAL))
                         End If
 
                         If operatorData(i).Already() Then
-                            If SelectData(6).Count <> 0 Then chkFlag = chkFlag Or CHK_ALREADY
+                            If SelectData(6).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_ALREADY Or CHK_UNPOSSESS))
                         Else
-                            If SelectData(7).Count <> 0 Then chkFlag = chkFlag Or CHK_UNPOSSESS
+                            If SelectData(7).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_ALREADY Or CHK_UNPOSSESS))
                         End If
 
                         If operatorData(i).Complete Then
-                            If SelectData(8).Count <> 0 Then chkFlag = chkFlag Or CHK_IMPLE
+                            If SelectData(8).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_IMPLE Or CHK_NOT_IMPLE))
                         Else
-                            If SelectData(9).Count <> 0 Then chkFlag = chkFlag Or CHK_NOT_IMPLE
+                            If SelectData(9).Count <> 0 Then chkFlag = chkFlag Or (selectFlag And (CHK_IMPLE Or CHK_NOT_IMPLE))
                         End If
                         If SelectData(10).Contains(operatorData(i).Sex) Then chkFlag = chkFlag Or CHK_SEX
                         If SelectData(11).Contains(operatorData(i).Faction) Then chkFlag = chkFlag Or CHK_FACTION

@@ -11,8 +11,8 @@ Partial Public Class OperatorManagement
 
     ''' <summary>
     ''' Applies each pending growth row. It works out the items needed, covers shortfalls of items 1
-    ''' to 3 with lower items, and then deducts from stock and updates the operator only if every
-    ''' item is covered.
+    ''' to 3 with lower items, and then deducts from stock and updates the operator only if the
+    ''' step is above the current value and every item is covered.
     ''' </summary>
     Public Sub OperatorLevelRegister()
         Dim mate As String
@@ -53,12 +53,14 @@ Partial Public Class OperatorManagement
                                 targetLevel = MAXLEVEL(inputRarity, cgUseData.Elite)
                                 inputLevel = targetLevel
                             End If
+                            allClear = cgUseData.Level < targetLevel
                         Else
                             ' An Elite target first takes the level to the cap of the current
                             ' elite. Then promotion materials are added from the next elite up to
                             ' the target.
                             targetLevel = MAXLEVEL(inputRarity, cgUseData.Elite)
                             inputElite = inputLevel
+                            allClear = cgUseData.Elite < inputElite
                         End If
                         ' The tables are cumulative within one elite tier, so the difference is
                         ' the cost from the current level to the target. Both values use the
@@ -80,10 +82,11 @@ Partial Public Class OperatorManagement
                         End If
 
                     Case "SLv"
-                        If cgUseData.Skill < inputLevel Then
+                        allClear = cgUseData.Skill < inputLevel
+                        If allClear Then
                             ' Each step after the current skill level up to the target adds its
                             ' own material set. A target at or below the current level adds
-                            ' nothing.
+                            ' nothing and changes nothing.
                             For level As Integer = cgUseData.Skill + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).SkillLevel(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -91,7 +94,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "S1Mastery"
-                        If cgUseData.Skill1 < inputLevel Then
+                        allClear = cgUseData.Skill1 < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.Skill1 + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).Skill1Level(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -99,7 +103,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "S2Mastery"
-                        If cgUseData.Skill2 < inputLevel Then
+                        allClear = cgUseData.Skill2 < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.Skill2 + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).Skill2Level(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -107,7 +112,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "S3Mastery"
-                        If cgUseData.Skill3 < inputLevel Then
+                        allClear = cgUseData.Skill3 < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.Skill3 + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).Skill3Level(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -115,7 +121,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "ModuleX"
-                        If cgUseData.ModuleX < inputLevel Then
+                        allClear = cgUseData.ModuleX < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.ModuleX + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).ModuleDataX(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -123,7 +130,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "ModuleY"
-                        If cgUseData.ModuleY < inputLevel Then
+                        allClear = cgUseData.ModuleY < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.ModuleY + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).ModuleDataY(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -131,7 +139,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "ModuleD"
-                        If cgUseData.ModuleD < inputLevel Then
+                        allClear = cgUseData.ModuleD < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.ModuleD + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).ModuleDataD(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -139,7 +148,8 @@ Partial Public Class OperatorManagement
                             Next
                         End If
                     Case "ModuleA"
-                        If cgUseData.ModuleA < inputLevel Then
+                        allClear = cgUseData.ModuleA < inputLevel
+                        If allClear Then
                             For level As Integer = cgUseData.ModuleA + 1 To inputLevel
                                 Dim dic As Dictionary(Of Long, Long) = operatorData(OperatorIndex).ModuleDataA(level)
                                 IncreaseMaterialCount(dic, mateAry)
@@ -299,8 +309,8 @@ Partial Public Class OperatorManagement
             If EventPlanForm IsNot Nothing Then
                 EventPlanForm.EventPlanEnable_Changing(EventPlanEnableSw.Checked)
             End If
+            eventPlanEventUpdating = False
         End If
-        eventPlanEventUpdating = False
     End Sub
 
 
@@ -366,17 +376,19 @@ Partial Public Class OperatorManagement
                         If (SearchData.Rows(cnt).Cells(所持数.Index).Value < mateAry(cnt) * -1) Then
                             If cnt = mateNameIndex.Item(1) Then
                                 '下位素材に変換
-                                mateAry(mateNameIndex.Item(2)) += (mateAry(mateNameIndex.Item(1)) - SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
-                                mateAry(mateNameIndex.Item(1)) = SearchData.Rows(cnt).Cells(所持数.Index).Value
+                                ' The amounts are negative, so the shortfall is amount + stock and the
+                                ' whole stock is spent.
+                                mateAry(mateNameIndex.Item(2)) += (mateAry(mateNameIndex.Item(1)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
+                                mateAry(mateNameIndex.Item(1)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
                             ElseIf cnt = mateNameIndex.Item(2) Then
-                                Dim temp As Long = (mateAry(mateNameIndex.Item(2)) - SearchData.Rows(cnt).Cells(所持数.Index).Value) * 1000
-                                mateAry(mateNameIndex.Item(3)) += Int(temp / 400)
+                                Dim temp As Long = (mateAry(mateNameIndex.Item(2)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 1000
+                                mateAry(mateNameIndex.Item(3)) += temp \ 400
                                 temp = temp Mod 400
-                                mateAry(mateNameIndex.Item(4)) += temp
-                                mateAry(mateNameIndex.Item(2)) = SearchData.Rows(cnt).Cells(所持数.Index).Value
+                                mateAry(mateNameIndex.Item(4)) += temp / 200
+                                mateAry(mateNameIndex.Item(2)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
                             ElseIf cnt = mateNameIndex.Item(3) Then
-                                mateAry(mateNameIndex.Item(4)) += (mateAry(mateNameIndex.Item(3)) - SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
-                                mateAry(mateNameIndex.Item(3)) = SearchData.Rows(cnt).Cells(所持数.Index).Value
+                                mateAry(mateNameIndex.Item(4)) += (mateAry(mateNameIndex.Item(3)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
+                                mateAry(mateNameIndex.Item(3)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
                             Else
                                 resultLabel = "必要な素材が不足しています"
                                 allClear = False

@@ -351,7 +351,10 @@ Partial Public Class OperatorManagement
                     Dim SchTim As String = $"→{WorkTim:MM/dd HH:mm:ss}"
                     ScheduleTime.Text = SchTim
 
+                    TrainingTimer?.Stop()
+                    EndTrainingTimer?.Stop()
                     Dim DispatcherTimer = New System.Windows.Threading.DispatcherTimer()
+                    TrainingTimer = DispatcherTimer
                     ' Ticks once per second on the UI thread, so labels can be set directly.
                     DispatcherTimer.Interval = TimeSpan.FromSeconds(1)
                     AddHandler DispatcherTimer.Tick, AddressOf OnTickForTraining
@@ -379,6 +382,7 @@ Partial Public Class OperatorManagement
 
             '1分後に再確認
             Dim DispatcherTimer = New System.Windows.Threading.DispatcherTimer()
+            EndTrainingTimer = DispatcherTimer
             ' "Done!" stays shown for one minute, then OnTickForEndTraining hides the display.
             DispatcherTimer.Interval = TimeSpan.FromMinutes(1)
             AddHandler DispatcherTimer.Tick, AddressOf OnTickForEndTraining

@@ -81,6 +81,11 @@ Partial Class OperatorManagement
     Private NeedTime As TimeSpan
     Private CurrentTime As TimeSpan
     ''' <summary>
+    ''' The running training's countdown and its one-minute end timer; a new training stops both.
+    ''' </summary>
+    Private TrainingTimer As System.Windows.Threading.DispatcherTimer
+    Private EndTrainingTimer As System.Windows.Threading.DispatcherTimer
+    ''' <summary>
     ''' This table has the same row layout as LoadOperatorData.ELITECOIN, with three columns per row. For example,
     ''' MAXLEVEL(4, 1) is 60 and MAXLEVEL(6, 2) is 90. Row 0 is all -1, so real lookups start at row
     ''' 1.

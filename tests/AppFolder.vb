@@ -39,6 +39,12 @@ Public Class AppFolder
         Return Path.Combine(Root, "userdata", name)
     End Function
 
+    ''' <summary>Rewrites one of the sample input files before the start.</summary>
+    Public Sub EditInput(name As String, edit As Func(Of String, String))
+        Dim inputFile As String = Path.Combine(Root, "inputdata", name)
+        File.WriteAllText(inputFile, edit(File.ReadAllText(inputFile)))
+    End Sub
+
     ''' <summary>Starts the main form the way the program does and shows it.</summary>
     Public Function Start() As Arknights_GlowObjective.OperatorManagement
         Dim asm As Assembly = GetType(Arknights_GlowObjective.OperatorManagement).Assembly
@@ -52,8 +58,9 @@ Public Class AppFolder
     End Function
 
     ''' <summary>Starts the program in a new folder, runs the body and closes every form.</summary>
-    Public Shared Sub Run(body As Action(Of AppFolder, Arknights_GlowObjective.OperatorManagement), Optional userFiles As Dictionary(Of String, String) = Nothing)
+    Public Shared Sub Run(body As Action(Of AppFolder, Arknights_GlowObjective.OperatorManagement), Optional userFiles As Dictionary(Of String, String) = Nothing, Optional prepare As Action(Of AppFolder) = Nothing)
         Using folder As New AppFolder(userFiles)
+            If prepare IsNot Nothing Then prepare(folder)
             Dim form = folder.Start()
             Try
                 body(folder, form)

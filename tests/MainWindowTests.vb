@@ -40,6 +40,11 @@ Public Class MainWindowTests
                      ' Modules cap at 3.
                      TypeIntoCell(g, 3, "目標モジュールY", "5")
                      Assert.Equal(3S, Cell(form, 3, "目標モジュールY"))
+                     ' Elite back to 0 brings skill 7 down to that elite's cap of 4.
+                     TypeIntoCell(g, 0, "現在昇進", "1")
+                     TypeIntoCell(g, 0, "現在スキル", "7")
+                     TypeIntoCell(g, 0, "現在昇進", "0")
+                     Assert.Equal(4S, Cell(form, 0, "現在スキル"))
                      ' Potential makes the operator owned; group is kept.
                      TypeIntoCell(g, 0, "潜在", "3")
                      TypeIntoCell(g, 0, "グループ", "B")
@@ -129,6 +134,18 @@ Public Class MainWindowTests
                      Assert.Equal("Mira,Mira Alter,Kest Shade", Names(form))
                      form.FilterResetButton.PerformClick()
                      Assert.Equal(7, form.OperatorGridView.Rows.Count)
+                     ' Both options of one pair keep every operator, whichever state it is in.
+                     For Each pair As Func(Of Form5_Filter, CheckedListBox) In {Function(x As Form5_Filter) x.PossessionCheckedList, Function(x As Form5_Filter) x.ImpleCheckedList, Function(x As Form5_Filter) x.AcompCheckedList}
+                         Using AnswerDialogs(Sub(f)
+                                                 pair(DirectCast(f, Form5_Filter)).SetItemChecked(0, True)
+                                                 pair(DirectCast(f, Form5_Filter)).SetItemChecked(1, True)
+                                                 f.DialogResult = DialogResult.OK
+                                             End Sub)
+                             form.OperatorFilterButton.PerformClick()
+                         End Using
+                         Assert.Equal(7, form.OperatorGridView.Rows.Count)
+                         form.FilterResetButton.PerformClick()
+                     Next
                  End Sub)
     End Sub
 
@@ -214,6 +231,20 @@ Public Class MainWindowTests
                      Bulk(form, Sub(t) t.StartRare.SelectedIndex = 0)
                      Assert.Equal("Pom", Names(form))
                      Assert.Equal(30S, Cell(form, 0, "目標レベル"))
+                     ' Text that is not a number becomes the box's minimum when focus leaves it.
+                     Dim minimums As New List(Of String)
+                     Using AnswerDialogs(Sub(f)
+                                             Dim t = DirectCast(f, Form3_TargetInput)
+                                             For Each box In {t.TgtElite, t.TgtLevel, t.TgtSkill, t.TgtSkill1, t.TgtModuleX}
+                                                 box.Text = "abc"
+                                                 GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {EventArgs.Empty})
+                                                 minimums.Add(box.Text)
+                                             Next
+                                             f.DialogResult = DialogResult.Cancel
+                                         End Sub)
+                         form.TargetBulk.PerformClick()
+                     End Using
+                     Assert.Equal({"0", "1", "1", "0", "0"}, minimums)
                  End Sub)
     End Sub
 

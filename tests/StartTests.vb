@@ -29,4 +29,16 @@ Public Class StartTests
                  End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Start_ReadsTheReleaseDatesWhateverTheSystemCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        ' Its calendar is not Gregorian.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ar-SA")
+        Try
+            AppFolder.Run(Sub(folder, form) Assert.Equal(7, form.OperatorGridView.Rows.Count))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
 End Class

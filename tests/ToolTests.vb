@@ -90,7 +90,8 @@ Public Class ToolTests
                 TypeIntoCell(form.OperatorGridView, 3, "目標昇進", "1")
                 ' Ore Block is plan row 7 (the EXP total has no row).
                 TypeIntoCell(plan.EventPlanGridView, 7, "Summer", "1500")
-                Assert.Equal("1,600", Mate(form, 8).Replace(" ", ""))
+                ' While the plan is on the main stock holds the sum as it is, not normalised.
+                Assert.Equal("1600", Mate(form, 8))
                 Assert.Equal("1,598", form.MaterialGridView.Rows(8).Cells("余り").Value)
                 form.SaveStripMenu.PerformClick()
                 Assert.Contains("30013,1500", File.ReadAllText(folder.UserFile("evitem.csv")))
@@ -164,7 +165,50 @@ Public Class ToolTests
                      ' A row can be deleted.
                      RaiseGridEvent(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("行削除").Index, 1))
                      Assert.Equal(1, grid.Rows.Count)
+                     ' A level below the current one is already reached: the level stays and no coin
+                     ' comes back.
+                     TypeIntoCell(form.OperatorGridView, 3, "現在レベル", "20")
+                     DoubleClickCell(form.OperatorGridView, 3, "オペレータ")
+                     TypeIntoCell(grid, 1, "レベル", "5")
+                     reg.RegisterButton.PerformClick()
+                     Assert.Equal("既に達成済みです", grid.Rows(1).Cells("メッセージ").Value)
+                     Assert.Equal(20S, form.OperatorGridView.Rows(3).Cells("現在レベル").Value)
+                     Assert.Equal("981,699", Mate(form, 5))
                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GrowthRegister_UpgradeWithNoStepGetsEveryStepToChooseFrom()
+        ' Mira Alter without growth data has no valid step.
+        Dim noAlterSteps As Action(Of AppFolder) = Sub(folder) folder.EditInput("opedata.csv", Function(text) String.Join(vbLf, text.Split(CChar(vbLf)).Where(Function(l) Not l.StartsWith("A001_1"))))
+        AppFolder.Run(Sub(folder, form)
+                     form.GrowRegisterStripMenu.PerformClick()
+                     DoubleClickCell(form.OperatorGridView, 1, "オペレータ")
+                     Dim grid = Opened(Of Form6_OperatorRegister)().OperatorGrowGridView
+                     Assert.Equal(1, grid.Rows.Count)
+                     Assert.Equal(10, DirectCast(grid.Rows(0).Cells("ステップ"), DataGridViewComboBoxCell).Items.Count)
+                     Assert.Equal(1, grid.Rows(0).Cells("レベル").Value)
+                 End Sub, prepare:=noAlterSteps)
+    End Sub
+
+    <Fact>
+    Public Sub MaterialRegister_CraftingShortOfExpItemsSpendsLowerOnes()
+        ' Module Data crafted from 2 Advanced Record (2000 EXP) and 1 Mid Record (1000 EXP).
+        Dim expRecipe As Action(Of AppFolder) = Sub(folder) folder.EditInput("itemdata.csv", Function(text) text.Replace("32001" & vbTab & "4" & vbTab & vbTab & vbTab & vbTab, "32001" & vbTab & "4" & vbTab & "1" & vbTab & "2" & vbTab & "2" & vbTab & "1"))
+        AppFolder.Run(Sub(folder, form)
+                     ' 1 Advanced and no Mid Record: 1 Advanced short makes 2 Mid, and 3 Mid short
+                     ' make 7 Basic (400) and 1 Intro Record (200).
+                     TypeIntoCell(form.MaterialGridView, 0, "所持数", "1")
+                     TypeIntoCell(form.MaterialGridView, 1, "所持数", "0")
+                     DoubleClickCell(form.MaterialGridView, 17, "MaterialName")
+                     Dim reg = Opened(Of Form7_MaterialRegister)()
+                     TypeIntoCell(reg.MaterialRegisterGridView, 0, "手段", "加工")
+                     TypeIntoCell(reg.MaterialRegisterGridView, 0, "個数", "1")
+                     reg.RegisterButton.PerformClick()
+                     Assert.Equal("更新しました", reg.MaterialRegisterGridView.Rows(0).Cells("メッセージ").Value)
+                     Assert.Equal({"0", "0", "93", "99"}, Enumerable.Range(0, 4).Select(Function(r) Mate(form, r)))
+                     Assert.Equal("101", Mate(form, 17))
+                 End Sub, prepare:=expRecipe)
     End Sub
 
     <Fact>
