@@ -358,7 +358,7 @@ Partial Public Class OperatorManagement
     Private Sub PenStaOutput_Click(sender As Object, e As EventArgs) Handles PenStaOutput.Click
 
         'ペンギンデータ解釈
-        Dim od As New StringBuilder("{""@type"":""@penguin-statistics/planner/config"",""items"":[")
+        Dim outputJson As New StringBuilder("{""@type"":""@penguin-statistics/planner/config"",""items"":[")
         Dim haveData As String
         Dim needData As String
         Dim res As String
@@ -371,18 +371,18 @@ Partial Public Class OperatorManagement
                 haveData = ",""have"":" & Replace(CStr(MaterialGridView.Rows(CInt(mateNoWk)).Cells(所持数.Index).Value), ",", "")
                 needData = ",""need"":" & Replace(CStr(MaterialGridView.Rows(CInt(mateNoWk)).Cells(必要数.Index).Value), ",", "")
                 res = "{""id"":""" & CStr(mateData(CInt(mateNoWk)).ID) & """" & haveData & needData & "},"
-                od.Append(res)
+                outputJson.Append(res)
             End If
         Next
 
         ' This cuts the final character, which is the trailing comma after the last item, and then
         ' closes the array and adds fixed planner options. At least one material must have been
         ' appended.
-        od = New StringBuilder(Microsoft.VisualBasic.Left(od.ToString, Len(od.ToString) - 1) & "],""options"":{""byProduct"":false,""requireExp"":false,""requireLmb"":false},""excludes"":[]}")
+        outputJson = New StringBuilder(Microsoft.VisualBasic.Left(outputJson.ToString, Len(outputJson.ToString) - 1) & "],""options"":{""byProduct"":false,""requireExp"":false,""requireLmb"":false},""excludes"":[]}")
 
-        Dim mysite As New Form2_Export
-        With mysite
-            .Show(od.ToString)
+        Dim exportForm As New Form2_Export
+        With exportForm
+            .Show(outputJson.ToString)
             .Dispose()
         End With
 
@@ -391,8 +391,8 @@ Partial Public Class OperatorManagement
     'ターゲット一括設定
     Private Sub TargetBulk_Click(sender As Object, e As EventArgs) Handles TargetBulk.Click
 
-        Dim ptr As New Form3_TargetInput(LanguageData(LangMode).systemLang)
-        With ptr
+        Dim targetForm As New Form3_TargetInput(LanguageData(LangMode).systemLang)
+        With targetForm
 
             If .ShowDialog() = DialogResult.OK Then
 
@@ -444,15 +444,15 @@ Partial Public Class OperatorManagement
                     'レア度変換
                     If groupDic.ContainsKey(operatorData(CInt(OpeCode)).Rarity) Then
 
-                        Dim ClvWk As Object
+                        Dim opeLvl As OperatorLevel
                         ' The checkbox decides whether the bulk values go into the current levels
                         ' or the target levels.
                         If .CurrentCheck.Checked Then
-                            ClvWk = userOperatorLevel(CInt(OpeCode)).CurrentLevel
-                            Bulk(wInput, OpeCode, ClvWk)
+                            opeLvl = userOperatorLevel(CInt(OpeCode)).CurrentLevel
+                            Bulk(wInput, OpeCode, opeLvl)
                         Else
-                            ClvWk = userOperatorLevel(CInt(OpeCode)).TargetLevel
-                            Bulk(wInput, OpeCode, ClvWk)
+                            opeLvl = userOperatorLevel(CInt(OpeCode)).TargetLevel
+                            Bulk(wInput, OpeCode, opeLvl)
                         End If
 
                     End If

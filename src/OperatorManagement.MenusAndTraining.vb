@@ -515,9 +515,9 @@ Partial Public Class OperatorManagement
             ' Only materials with ID above 10000 go to the planner. Counts have their commas
             ' stripped because the grid shows thousands separators.
             If mateData(i).ID > 10000 Then
-                Dim tmpTx_2 As String = ",""have"":" & Replace(MaterialGridView.Rows(i).Cells(所持数.Index).Value, ",", "")
-                Dim tmpTx_3 As String = ",""need"":" & Replace(MaterialGridView.Rows(i).Cells(必要数.Index).Value, ",", "")
-                Dim tempData As String = "{""id"":""" & CStr(mateData(i).ID) & """" & tmpTx_2 & tmpTx_3 & "},"
+                Dim haveData As String = ",""have"":" & Replace(MaterialGridView.Rows(i).Cells(所持数.Index).Value, ",", "")
+                Dim needData As String = ",""need"":" & Replace(MaterialGridView.Rows(i).Cells(必要数.Index).Value, ",", "")
+                Dim tempData As String = "{""id"":""" & CStr(mateData(i).ID) & """" & haveData & needData & "},"
                 JsonData += tempData
             End If
         Next

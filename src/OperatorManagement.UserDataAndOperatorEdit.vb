@@ -348,9 +348,9 @@ Partial Public Class OperatorManagement
     Private Sub OpeChange(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles OperatorGridView.CellValidated
 
         'オペレータデータが書き換えられた時の状況を更新
-        Dim vv As Long = OperatorGridView.Rows(e.RowIndex).Cells(defaultSort.Index).Value
+        Dim opeNo As Long = OperatorGridView.Rows(e.RowIndex).Cells(defaultSort.Index).Value
         Dim value As String = OperatorGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
-        Dim rarity As Short = operatorData(vv).Rarity
+        Dim rarity As Short = operatorData(opeNo).Rarity
         ' Trust is stored as text with separators removed, and the cleaned text is written back to
         ' the cell.
         If {信頼度.Index}.Contains(e.ColumnIndex) Then
@@ -361,9 +361,9 @@ Partial Public Class OperatorManagement
             End If
             OperatorGridView.Rows(e.RowIndex).Cells(信頼度.Index).Value = vtmp
 
-            userOperatorLevel(vv).Trust = vtmp
+            userOperatorLevel(opeNo).Trust = vtmp
             If TrustSyncSw.Checked Then
-                Dim tmpAlternate As String = operatorData(vv).Alternate
+                Dim tmpAlternate As String = operatorData(opeNo).Alternate
                 ' With sync on, an operator with an Alternate code gets the same trust copied to
                 ' that other operator.
                 If tmpAlternate <> "" Then '同期がオンかつOCRからの転記
@@ -378,14 +378,14 @@ Partial Public Class OperatorManagement
 
             If value = "" Then value = 0
 
-            If vv < opeCnt Then
+            If opeNo < opeCnt Then
 
-                Dim ocL As OperatorLevel = userOperatorLevel(vv).CurrentLevel
-                Dim otL As OperatorLevel = userOperatorLevel(vv).TargetLevel
+                Dim ocL As OperatorLevel = userOperatorLevel(opeNo).CurrentLevel
+                Dim otL As OperatorLevel = userOperatorLevel(opeNo).TargetLevel
 
                 Select Case e.ColumnIndex
                     Case 潜在.Index
-                        userOperatorLevel(vv).Potential = value
+                        userOperatorLevel(opeNo).Potential = value
                     Case 現在昇進.Index 'コンボボックス　文字列
                         ' A new elite value lowers Level to the maximum for this rarity and elite
                         ' when Level is above it. Level is never raised here.
@@ -405,19 +405,19 @@ Partial Public Class OperatorManagement
                     Case 現在モジュールX.Index
                         ' Module values are stored only for modules the operator has; other module
                         ' edits are ignored.
-                        If operatorData(vv).ValidModuleDataX Then
+                        If operatorData(opeNo).ValidModuleDataX Then
                             ocL.ModuleX = value
                         End If
                     Case 現在モジュールY.Index
-                        If operatorData(vv).ValidModuleDataY Then
+                        If operatorData(opeNo).ValidModuleDataY Then
                             ocL.ModuleY = value
                         End If
                     Case 現在モジュールD.Index
-                        If operatorData(vv).ValidModuleDataD Then
+                        If operatorData(opeNo).ValidModuleDataD Then
                             ocL.ModuleD = value
                         End If
                     Case 現在モジュールA.Index
-                        If operatorData(vv).ValidModuleDataA Then
+                        If operatorData(opeNo).ValidModuleDataA Then
                             ocL.ModuleA = value
                         End If
                     Case 目標昇進.Index 'コンボボックス
@@ -435,25 +435,25 @@ Partial Public Class OperatorManagement
                     Case 目標特化3.Index
                         otL.Skill3 = value
                     Case 目標モジュールX.Index
-                        If operatorData(vv).ValidModuleDataX Then
+                        If operatorData(opeNo).ValidModuleDataX Then
                             otL.ModuleX = value
                         End If
                     Case 目標モジュールY.Index
-                        If operatorData(vv).ValidModuleDataY Then
+                        If operatorData(opeNo).ValidModuleDataY Then
                             otL.ModuleY = value
                         End If
                     Case 目標モジュールD.Index
-                        If operatorData(vv).ValidModuleDataD Then
+                        If operatorData(opeNo).ValidModuleDataD Then
                             otL.ModuleD = value
                         End If
                     Case 目標モジュールA.Index
-                        If operatorData(vv).ValidModuleDataA Then
+                        If operatorData(opeNo).ValidModuleDataA Then
                             otL.ModuleA = value
                         End If
                 End Select
 
                 ' Group is read back from the row on every edit except trust.
-                userOperatorLevel(vv).Group = OperatorGridView.Rows(e.RowIndex).Cells(グループ.Index).Value
+                userOperatorLevel(opeNo).Group = OperatorGridView.Rows(e.RowIndex).Cells(グループ.Index).Value
             End If
         End If
 
@@ -472,10 +472,10 @@ Partial Public Class OperatorManagement
 
         ' Maps the operator index to its grid row, so tooltips are set only for operators shown in
         ' the grid. A repeated defaultSort value makes Add throw.
-        Dim ropemat As Dictionary(Of Long, Long) = New Dictionary(Of Long, Long)
+        Dim opeRowDic As Dictionary(Of Long, Long) = New Dictionary(Of Long, Long)
         For i As Integer = 0 To OperatorGridView.Rows.Count - 1
             'オペレータIDと表の行数の対応表を作る
-            ropemat.Add(OperatorGridView.Rows(i).Cells(defaultSort.Index).Value, CLng(i))
+            opeRowDic.Add(OperatorGridView.Rows(i).Cells(defaultSort.Index).Value, CLng(i))
         Next i
 
         For iCnt As Long = 0 To opeCnt - 1
@@ -583,9 +583,9 @@ Partial Public Class OperatorManagement
                 operatorData(iCnt).Complete = False
             End If
 
-            If ropemat.ContainsKey(iCnt) = True Then
+            If opeRowDic.ContainsKey(iCnt) = True Then
 
-                OperatorGridView.Rows(ropemat.Item(iCnt)).Cells(オペレータ.Index).ToolTipText = LakStr
+                OperatorGridView.Rows(opeRowDic.Item(iCnt)).Cells(オペレータ.Index).ToolTipText = LakStr
             End If
         Next iCnt
     End Sub
