@@ -83,12 +83,12 @@ Partial Public Class OperatorManagement
         If MaterialGridView.Rows.Count > 3 Then
             ' The row for ID 1000 is rebuilt from the counts owned of IDs 1 to 4, weighted 2000,
             ' 1000, 400 and 200. Example: 2 of ID 1 and 1 of ID 4 give 4,200.
-            MaterialGridView.Rows(CInt(mateNameIndex(1000))).Cells(所持数.Index).Value = _
+            MaterialGridView.Rows(CInt(mateNameIndex(経験値))).Cells(所持数.Index).Value = _
                 String.Format("{0:#,0}", _
-                MaterialGridView.Rows(CInt(mateNameIndex(1))).Cells(所持数.Index).Value * 2000 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(2))).Cells(所持数.Index).Value * 1000 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(3))).Cells(所持数.Index).Value * 400 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(4))).Cells(所持数.Index).Value * 200 _
+                MaterialGridView.Rows(CInt(mateNameIndex(上級作戦記録))).Cells(所持数.Index).Value * 2000 + _
+                MaterialGridView.Rows(CInt(mateNameIndex(中級作戦記録))).Cells(所持数.Index).Value * 1000 + _
+                MaterialGridView.Rows(CInt(mateNameIndex(初級作戦記録))).Cells(所持数.Index).Value * 400 + _
+                MaterialGridView.Rows(CInt(mateNameIndex(入門作戦記録))).Cells(所持数.Index).Value * 200 _
                      )
 
         End If

@@ -56,8 +56,8 @@ Partial Public Class OperatorManagement
             End If
 
             ' Exp and coin totals are stored in the material slots mapped from IDs 1000 and 2000.
-            mateForms(mateNameIndex(1000)) += exp
-            mateForms(mateNameIndex(2000)) += coin
+            mateForms(mateNameIndex(経験値)) += exp
+            mateForms(mateNameIndex(龍門幣)) += coin
 
             'Skill
             For j = 2 To userOpeLevel.Skill

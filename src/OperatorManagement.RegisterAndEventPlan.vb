@@ -70,7 +70,7 @@ Partial Public Class OperatorManagement
                         ExpCalc(mateAry, expTemp)
                         ' The coin cost goes to the row for ID 2000, separately from the EXP
                         ' items.
-                        mateAry(mateNameIndex.Item(2000)) = coinTemp
+                        mateAry(mateNameIndex.Item(龍門幣)) = coinTemp
                         If cgUseData.Elite < inputElite Then
                             ' The current elite's own material set is never counted, only the
                             ' steps above it.
@@ -166,25 +166,25 @@ Partial Public Class OperatorManagement
                     If (0 < mateAry(cntb)) Then
                         If (SearchData.Rows(cntb).Cells(所持数.Index).Value >= mateAry(cntb)) Then
                             ' Enough in stock: nothing is converted.
-                        ElseIf (cntb = mateNameIndex.Item(1)) Then
+                        ElseIf (cntb = mateNameIndex.Item(上級作戦記録)) Then
                             ' Item 1 is capped at the stock and the difference, doubled, moves to
                             ' item 2 (2000 = 2 × 1000). Example: need 5, hold 3, so 4 more of item
                             ' 2.
-                            mateAry(mateNameIndex.Item(2)) += (mateAry(mateNameIndex.Item(1)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 2
-                            mateAry(mateNameIndex.Item(1)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
-                        ElseIf (cntb = mateNameIndex.Item(2)) Then
+                            mateAry(mateNameIndex.Item(中級作戦記録)) += (mateAry(mateNameIndex.Item(上級作戦記録)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 2
+                            mateAry(mateNameIndex.Item(上級作戦記録)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
+                        ElseIf (cntb = mateNameIndex.Item(中級作戦記録)) Then
                             ' The item 2 difference is turned back into EXP and split into items 3
                             ' and 4. Example: 3 short gives 3000, which is 7 of item 3 and 200
                             ' left, so 1 of item 4.
-                            Dim temp As Long = (mateAry(mateNameIndex.Item(2)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 1000
-                            mateAry(mateNameIndex.Item(3)) += temp \ 400
+                            Dim temp As Long = (mateAry(mateNameIndex.Item(中級作戦記録)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 1000
+                            mateAry(mateNameIndex.Item(初級作戦記録)) += temp \ 400
                             temp = temp Mod 400
-                            mateAry(mateNameIndex.Item(4)) += (temp) / 200
-                            mateAry(mateNameIndex.Item(2)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
-                        ElseIf (cntb = mateNameIndex.Item(3)) Then
+                            mateAry(mateNameIndex.Item(入門作戦記録)) += (temp) / 200
+                            mateAry(mateNameIndex.Item(中級作戦記録)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
+                        ElseIf (cntb = mateNameIndex.Item(初級作戦記録)) Then
                             ' One item 3 equals two of item 4 (400 = 2 × 200).
-                            mateAry(mateNameIndex.Item(4)) += (mateAry(mateNameIndex.Item(3)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 2
-                            mateAry(mateNameIndex.Item(3)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
+                            mateAry(mateNameIndex.Item(入門作戦記録)) += (mateAry(mateNameIndex.Item(初級作戦記録)) - SearchData.Rows(cntb).Cells(所持数.Index).Value) * 2
+                            mateAry(mateNameIndex.Item(初級作戦記録)) = SearchData.Rows(cntb).Cells(所持数.Index).Value
                         End If
                         ' The first item still short after conversion fails the whole row. Nothing
                         ' is deducted, and the partly converted array is dropped because each row
@@ -280,19 +280,19 @@ Partial Public Class OperatorManagement
         ' 3450 becomes 3600.
         If 0 < exp Then exp = CInt(Math.Ceiling(exp / 200) * 200)
         If exp >= 龍門幣 Then
-            mateAry(mateNameIndex.Item(1)) = Int(exp / 2000)
-            exp -= mateAry(mateNameIndex.Item(1)) * 龍門幣
+            mateAry(mateNameIndex.Item(上級作戦記録)) = Int(exp / 2000)
+            exp -= mateAry(mateNameIndex.Item(上級作戦記録)) * 龍門幣
         End If
         If exp >= 経験値 Then
-            mateAry(mateNameIndex.Item(2)) = Int(exp / 1000)
-            exp -= mateAry(mateNameIndex.Item(2)) * 経験値
+            mateAry(mateNameIndex.Item(中級作戦記録)) = Int(exp / 1000)
+            exp -= mateAry(mateNameIndex.Item(中級作戦記録)) * 経験値
         End If
         If exp >= 400 Then
-            mateAry(mateNameIndex.Item(3)) = Int(exp / 400)
-            exp -= mateAry(mateNameIndex.Item(3)) * 400
+            mateAry(mateNameIndex.Item(初級作戦記録)) = Int(exp / 400)
+            exp -= mateAry(mateNameIndex.Item(初級作戦記録)) * 400
         End If
         If exp >= 200 Then
-            mateAry(mateNameIndex.Item(4)) = Int(exp / 200)
+            mateAry(mateNameIndex.Item(入門作戦記録)) = Int(exp / 200)
         End If
     End Sub
 
@@ -328,7 +328,7 @@ Partial Public Class OperatorManagement
     Private Sub AddMateriaRegister(sender As Object, e As DataGridViewCellEventArgs) Handles MaterialGridView.CellDoubleClick
         If {MaterialName.Index}.Contains(e.ColumnIndex) AndAlso (0 <= e.RowIndex) Then
             ' Rows whose ID is 1000 do not open the register form.
-            If MaterialGridView.Rows(e.RowIndex).Cells(MaterialID.Index).Value <> 1000 Then
+            If MaterialGridView.Rows(e.RowIndex).Cells(MaterialID.Index).Value <> 経験値 Then
                 ' This column must hold the row's index into mateData.
                 Dim dataGet As Long = MaterialGridView.Rows(e.RowIndex).Cells(matedefSort.Index).Value
 
@@ -374,21 +374,21 @@ Partial Public Class OperatorManagement
                         ' The stored amount is negative, so it is negated to compare it with the
                         ' stock.
                         If (SearchData.Rows(cnt).Cells(所持数.Index).Value < mateAry(cnt) * -1) Then
-                            If cnt = mateNameIndex.Item(1) Then
+                            If cnt = mateNameIndex.Item(上級作戦記録) Then
                                 '下位素材に変換
                                 ' The amounts are negative, so the shortfall is amount + stock and the
                                 ' whole stock is spent.
-                                mateAry(mateNameIndex.Item(2)) += (mateAry(mateNameIndex.Item(1)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
-                                mateAry(mateNameIndex.Item(1)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
-                            ElseIf cnt = mateNameIndex.Item(2) Then
-                                Dim temp As Long = (mateAry(mateNameIndex.Item(2)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 1000
-                                mateAry(mateNameIndex.Item(3)) += temp \ 400
+                                mateAry(mateNameIndex.Item(中級作戦記録)) += (mateAry(mateNameIndex.Item(上級作戦記録)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
+                                mateAry(mateNameIndex.Item(上級作戦記録)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
+                            ElseIf cnt = mateNameIndex.Item(中級作戦記録) Then
+                                Dim temp As Long = (mateAry(mateNameIndex.Item(中級作戦記録)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 1000
+                                mateAry(mateNameIndex.Item(初級作戦記録)) += temp \ 400
                                 temp = temp Mod 400
-                                mateAry(mateNameIndex.Item(4)) += temp / 200
-                                mateAry(mateNameIndex.Item(2)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
-                            ElseIf cnt = mateNameIndex.Item(3) Then
-                                mateAry(mateNameIndex.Item(4)) += (mateAry(mateNameIndex.Item(3)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
-                                mateAry(mateNameIndex.Item(3)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
+                                mateAry(mateNameIndex.Item(入門作戦記録)) += temp / 200
+                                mateAry(mateNameIndex.Item(中級作戦記録)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
+                            ElseIf cnt = mateNameIndex.Item(初級作戦記録) Then
+                                mateAry(mateNameIndex.Item(入門作戦記録)) += (mateAry(mateNameIndex.Item(初級作戦記録)) + SearchData.Rows(cnt).Cells(所持数.Index).Value) * 2
+                                mateAry(mateNameIndex.Item(初級作戦記録)) = SearchData.Rows(cnt).Cells(所持数.Index).Value * -1
                             Else
                                 resultLabel = "必要な素材が不足しています"
                                 allClear = False

@@ -67,7 +67,7 @@ Partial Public Class OperatorManagement
                 ' ItemRarity is sized 1 to 5, so material rarity must be 0 to 4.
                 .Cells(MaterialName.Index).Style.BackColor = useColor.ItemRarity(mateData(matSort).Rarity + 1)
                 ' Material ID 1000 keeps a read-only stock cell without the editable color.
-                If mateData(matSort).ID = 1000 Then
+                If mateData(matSort).ID = 経験値 Then
                     .Cells(所持数.Index).ReadOnly = True
                 Else
                     .Cells(所持数.Index).Style.BackColor = useColor.CurrentColor

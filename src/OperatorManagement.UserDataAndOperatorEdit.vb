@@ -274,7 +274,7 @@ Partial Public Class OperatorManagement
         End If
         For cRow As Integer = 0 To CInt(TargetGrid.Rows.Count - 1)
             ' Rows whose material ID is 1000 are not written.
-            If TargetGrid.Rows(cRow).Cells(MateIDColumn).Value <> 1000 Then
+            If TargetGrid.Rows(cRow).Cells(MateIDColumn).Value <> 経験値 Then
                 ' Separators are stripped so that CLng can read the count back, e.g. "12,345" is
                 ' written as 12345. Each line is ID,count,ratio, after a first line holding the
                 ' version.
