@@ -60,12 +60,12 @@ Partial Public Class OperatorManagement
     Public Sub CalcGroupChanged(Optional ByVal sender As System.Object = Nothing, Optional ByVal e As System.EventArgs = Nothing) Handles NotGlobalAlready.CheckedChanged, NotPossessionSW.CheckedChanged
         ' Every array is indexed by material row (0 to mateCnt-1) and starts at zero on each
         ' recalculation.
-        Dim MateHave(CInt(mateCnt - 1)) As Long         '所持指定数
-        Dim MateNeed(CInt(mateCnt - 1)) As Long         '必要数
-        Dim MateCreate(CInt(mateCnt - 1)) As Long       '生成必要数
-        Dim MateProcess(CInt(mateCnt - 1)) As Long      '生成数量
-        Dim MateShort(CInt(mateCnt - 1)) As Long        '不足数
-        Dim MateExcess(CInt(mateCnt - 1)) As Long       '余り数
+        Dim MateHave(mateCnt - 1) As Long         '所持指定数
+        Dim MateNeed(mateCnt - 1) As Long         '必要数
+        Dim MateCreate(mateCnt - 1) As Long       '生成必要数
+        Dim MateProcess(mateCnt - 1) As Long      '生成数量
+        Dim MateShort(mateCnt - 1) As Long        '不足数
+        Dim MateExcess(mateCnt - 1) As Long       '余り数
 
         Dim ProcPosLngWk As Long
         Dim ProcPosStrWk As String
@@ -83,12 +83,12 @@ Partial Public Class OperatorManagement
         If MaterialGridView.Rows.Count > 3 Then
             ' The row for ID 1000 is rebuilt from the counts owned of IDs 1 to 4, weighted 2000,
             ' 1000, 400 and 200. Example: 2 of ID 1 and 1 of ID 4 give 4,200.
-            MaterialGridView.Rows(CInt(mateNameIndex(経験値))).Cells(所持数.Index).Value = _
+            MaterialGridView.Rows(mateNameIndex(経験値)).Cells(所持数.Index).Value = _
                 String.Format("{0:#,0}", _
-                MaterialGridView.Rows(CInt(mateNameIndex(上級作戦記録))).Cells(所持数.Index).Value * 2000 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(中級作戦記録))).Cells(所持数.Index).Value * 1000 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(初級作戦記録))).Cells(所持数.Index).Value * 400 + _
-                MaterialGridView.Rows(CInt(mateNameIndex(入門作戦記録))).Cells(所持数.Index).Value * 200 _
+                MaterialGridView.Rows(mateNameIndex(上級作戦記録)).Cells(所持数.Index).Value * 2000 + _
+                MaterialGridView.Rows(mateNameIndex(中級作戦記録)).Cells(所持数.Index).Value * 1000 + _
+                MaterialGridView.Rows(mateNameIndex(初級作戦記録)).Cells(所持数.Index).Value * 400 + _
+                MaterialGridView.Rows(mateNameIndex(入門作戦記録)).Cells(所持数.Index).Value * 200 _
                      )
 
         End If
@@ -124,7 +124,7 @@ Partial Public Class OperatorManagement
             If totalOK = 3 Then
                 OperatorGridView.Rows(rowOpe).Cells(オペレータ.Index).Style.BackColor = useStyle.NormalColor
                 For mateidx As Long = 0 To mateCnt - 1 Step 1
-                    MateNeed(CInt(mateidx)) += operatorData(CInt(tmpcode)).LackMaterial(mateidx)
+                    MateNeed(mateidx) += operatorData(CInt(tmpcode)).LackMaterial(mateidx)
                 Next
             Else
                 OperatorGridView.Rows(rowOpe).Cells(オペレータ.Index).Style.BackColor = useStyle.OutOfCalc
@@ -176,22 +176,22 @@ Partial Public Class OperatorManagement
         'グレード4-0
         For makeCnt = 4 To 0 Step -1
             For mateNoWk As Long = 0 To mateCnt - 1
-                If mateData(CInt(mateNoWk)).Rarity = makeCnt Then
+                If mateData(mateNoWk).Rarity = makeCnt Then
 
                     ' Row index and mateData index are the same here, so the material grid rows
                     ' must stay in mateData order and must not be re-sorted.
-                    MateHave(CInt(mateNoWk)) = CLng(MaterialGridView.Rows(CInt(mateNoWk)).Cells(所持数.Index).Value)
+                    MateHave(mateNoWk) = CLng(MaterialGridView.Rows(mateNoWk).Cells(所持数.Index).Value)
 
                     '加工位置取得
-                    ProcPosStrWk = CStr(MaterialGridView.Rows(CInt(mateNoWk)).Cells(加工割合.Index).Value)
+                    ProcPosStrWk = CStr(MaterialGridView.Rows(mateNoWk).Cells(加工割合.Index).Value)
                     ' The last character is dropped as the "%". An empty cell counts as 0%.
                     ProcPosLngWk = CLng(If(ProcPosStrWk <> "", Microsoft.VisualBasic.Left(ProcPosStrWk, Len(ProcPosStrWk) - 1), 0))
 
                     'レジスタ生成数量及び生成元数量の算出
-                    ProcPosLngWk = CLng((MateNeed(CInt(mateNoWk)) + MateCreate(CInt(mateNoWk))) * ProcPosLngWk / 100)
+                    ProcPosLngWk = CLng((MateNeed(mateNoWk) + MateCreate(mateNoWk)) * ProcPosLngWk / 100)
 
                     'その時の使用必要数を減じる（加工反映）
-                    MateWk = Math.Max(0, ProcPosLngWk + MateHave(CInt(mateNoWk)) - (MateNeed(CInt(mateNoWk)) + MateCreate(CInt(mateNoWk))))       'マテリアル所持数が必要数に満たない場合の生成使用数量
+                    MateWk = Math.Max(0, ProcPosLngWk + MateHave(mateNoWk) - (MateNeed(mateNoWk) + MateCreate(mateNoWk)))       'マテリアル所持数が必要数に満たない場合の生成使用数量
                     ProcPosLngWk -= MateWk
 
                     'その時の生成数量（生成数）
@@ -199,20 +199,20 @@ Partial Public Class OperatorManagement
 
 
                     'その時点でのマテリアル不足
-                    MateProcess(CInt(mateNoWk)) = Math.Max(0, (MateNeed(CInt(mateNoWk)) + MateCreate(CInt(mateNoWk))) - ProcPosLngWk)
+                    MateProcess(mateNoWk) = Math.Max(0, (MateNeed(mateNoWk) + MateCreate(mateNoWk)) - ProcPosLngWk)
 
                     '不足数
-                    MateShort(CInt(mateNoWk)) = Math.Max(0, MateProcess(CInt(mateNoWk)) - CLng(MateHave(CInt(mateNoWk))))
+                    MateShort(mateNoWk) = Math.Max(0, MateProcess(mateNoWk) - MateHave(mateNoWk))
 
                     '余り数
-                    MateExcess(CInt(mateNoWk)) = Math.Max(0, CLng(MateHave(CInt(mateNoWk))) - MateProcess(CInt(mateNoWk)))
+                    MateExcess(mateNoWk) = Math.Max(0, MateHave(mateNoWk) - MateProcess(mateNoWk))
 
                     '生成数を元のマテリアルに必要数に加算
-                    For Each kvp As KeyValuePair(Of Long, Long) In mateData(CInt(mateNoWk)).CreateMate
+                    For Each kvp As KeyValuePair(Of Long, Long) In mateData(mateNoWk).CreateMate
                         ' kvp.Key is an ingredient's material ID and kvp.Value is the amount per
                         ' craft. mateNameIndex turns the ID into a row, so 2 crafts needing 3 each
                         ' add 6.
-                        MateCreate(CInt(mateNameIndex(CShort(kvp.Key)))) += ProcPosLngWk * kvp.Value
+                        MateCreate(mateNameIndex(kvp.Key)) += ProcPosLngWk * kvp.Value
                     Next
 
                 End If
@@ -225,16 +225,16 @@ Partial Public Class OperatorManagement
         For mateNoWk As Long = 0 To mateCnt - 1 Step 1
             ' Rows with IDs 1 to 4 only feed the ID 1000 total above, so their need, crafting,
             ' shortfall and surplus cells are never written.
-            If Not {1, 2, 3, 4}.Contains(MaterialGridView.Rows(CInt(mateNoWk)).Cells(MaterialID.Index).Value) Then
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(必要数.Index).Value = String.Format("{0:#,0}", MateNeed(CInt(mateNoWk)))
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(加工反映.Index).Value = String.Format("{0:#,0}", MateProcess(CInt(mateNoWk)))
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(不足数.Index).Value = String.Format("{0:#,0}", MateShort(CInt(mateNoWk)))
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(余り.Index).Value = String.Format("{0:#,0}", MateExcess(CInt(mateNoWk)))
+            If Not {1, 2, 3, 4}.Contains(MaterialGridView.Rows(mateNoWk).Cells(MaterialID.Index).Value) Then
+                MaterialGridView.Rows(mateNoWk).Cells(必要数.Index).Value = String.Format("{0:#,0}", MateNeed(mateNoWk))
+                MaterialGridView.Rows(mateNoWk).Cells(加工反映.Index).Value = String.Format("{0:#,0}", MateProcess(mateNoWk))
+                MaterialGridView.Rows(mateNoWk).Cells(不足数.Index).Value = String.Format("{0:#,0}", MateShort(mateNoWk))
+                MaterialGridView.Rows(mateNoWk).Cells(余り.Index).Value = String.Format("{0:#,0}", MateExcess(mateNoWk))
 
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(必要数.Index).Style.BackColor = CType(IIf(MateNeed(CInt(mateNoWk)) > 0, useColor.TargetColor, useColor.NormalColor), Color)
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(加工反映.Index).Style.BackColor = CType(IIf(MateProcess(CInt(mateNoWk)) > 0, useColor.TargetColor, useColor.NormalColor), Color)
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(不足数.Index).Style.BackColor = CType(IIf(MateShort(CInt(mateNoWk)) > 0, useColor.TargetColor, useColor.NormalColor), Color)
-                MaterialGridView.Rows(CInt(mateNoWk)).Cells(余り.Index).Style.BackColor = CType(IIf(MateExcess(CInt(mateNoWk)) > 0, useColor.TargetColor, useColor.NormalColor), Color)
+                MaterialGridView.Rows(mateNoWk).Cells(必要数.Index).Style.BackColor = CType(IIf(MateNeed(mateNoWk) > 0, useColor.TargetColor, useColor.NormalColor), Color)
+                MaterialGridView.Rows(mateNoWk).Cells(加工反映.Index).Style.BackColor = CType(IIf(MateProcess(mateNoWk) > 0, useColor.TargetColor, useColor.NormalColor), Color)
+                MaterialGridView.Rows(mateNoWk).Cells(不足数.Index).Style.BackColor = CType(IIf(MateShort(mateNoWk) > 0, useColor.TargetColor, useColor.NormalColor), Color)
+                MaterialGridView.Rows(mateNoWk).Cells(余り.Index).Style.BackColor = CType(IIf(MateExcess(mateNoWk) > 0, useColor.TargetColor, useColor.NormalColor), Color)
             End If
 
         Next
@@ -251,12 +251,12 @@ Partial Public Class OperatorManagement
 
             Dim row As DataGridViewRow = OperatorGridView.Rows(nowRowPos)
             Dim OpeWk As Long = CLng(row.Cells(defaultSort.Index).Value)
-            Dim sts As OperatorStatus = userOperatorLevel(CInt(OpeWk))
-            Dim eclvl As OperatorLevel = userOperatorLevel(CInt(OpeWk)).CurrentLevel
-            Dim tglvl As OperatorLevel = userOperatorLevel(CInt(OpeWk)).TargetLevel
+            Dim sts As OperatorStatus = userOperatorLevel(OpeWk)
+            Dim eclvl As OperatorLevel = userOperatorLevel(OpeWk).CurrentLevel
+            Dim tglvl As OperatorLevel = userOperatorLevel(OpeWk).TargetLevel
 
             '昇進前提の場合 (潜在,信頼度は一括設定から除外)
-            If Not (operatorData(CInt(OpeWk)).Upgrade) Then
+            If Not (operatorData(OpeWk).Upgrade) Then
 
                 row.Cells(潜在.Index).Value = sts.Potential
                 row.Cells(信頼度.Index).Value = sts.Trust
@@ -272,42 +272,42 @@ Partial Public Class OperatorManagement
 
             ' Cells for skills and modules that an operator lacks are never written, so they keep
             ' whatever value they already had.
-            If operatorData(CInt(OpeWk)).ValidSkillLevel Then
+            If operatorData(OpeWk).ValidSkillLevel Then
                 row.Cells(現在スキル.Index).Value = eclvl.Skill
                 row.Cells(目標スキル.Index).Value = tglvl.Skill
             End If
 
-            If operatorData(CInt(OpeWk)).ValidSkill1Level Then
+            If operatorData(OpeWk).ValidSkill1Level Then
                 row.Cells(現在特化1.Index).Value = eclvl.Skill1
                 row.Cells(目標特化1.Index).Value = tglvl.Skill1
             End If
 
-            If operatorData(CInt(OpeWk)).ValidSkill2Level Then
+            If operatorData(OpeWk).ValidSkill2Level Then
                 row.Cells(現在特化2.Index).Value = eclvl.Skill2
                 row.Cells(目標特化2.Index).Value = tglvl.Skill2
             End If
 
-            If operatorData(CInt(OpeWk)).ValidSkill3Level Then
+            If operatorData(OpeWk).ValidSkill3Level Then
                 row.Cells(現在特化3.Index).Value = eclvl.Skill3
                 row.Cells(目標特化3.Index).Value = tglvl.Skill3
             End If
 
-            If operatorData(CInt(OpeWk)).ValidModuleDataX Then
+            If operatorData(OpeWk).ValidModuleDataX Then
                 row.Cells(現在モジュールX.Index).Value = eclvl.ModuleX
                 row.Cells(目標モジュールX.Index).Value = tglvl.ModuleX
             End If
 
-            If operatorData(CInt(OpeWk)).ValidModuleDataY Then
+            If operatorData(OpeWk).ValidModuleDataY Then
                 row.Cells(現在モジュールY.Index).Value = eclvl.ModuleY
                 row.Cells(目標モジュールY.Index).Value = tglvl.ModuleY
             End If
 
-            If operatorData(CInt(OpeWk)).ValidModuleDataD Then
+            If operatorData(OpeWk).ValidModuleDataD Then
                 row.Cells(現在モジュールD.Index).Value = eclvl.ModuleD
                 row.Cells(目標モジュールD.Index).Value = tglvl.ModuleD
             End If
 
-            If operatorData(CInt(OpeWk)).ValidModuleDataA Then
+            If operatorData(OpeWk).ValidModuleDataA Then
                 row.Cells(現在モジュールA.Index).Value = eclvl.ModuleA
                 row.Cells(目標モジュールA.Index).Value = tglvl.ModuleA
             End If
@@ -365,12 +365,12 @@ Partial Public Class OperatorManagement
 
         For mateNoWk As Long = 0 To mateCnt - 1
             ' Only materials with an ID above 10000 are exported.
-            If mateData(CInt(mateNoWk)).ID > 10000 Then
+            If mateData(mateNoWk).ID > 10000 Then
                 ' Thousands separators are removed so that have and need are written as plain JSON
                 ' numbers.
-                haveData = ",""have"":" & Replace(CStr(MaterialGridView.Rows(CInt(mateNoWk)).Cells(所持数.Index).Value), ",", "")
-                needData = ",""need"":" & Replace(CStr(MaterialGridView.Rows(CInt(mateNoWk)).Cells(必要数.Index).Value), ",", "")
-                res = "{""id"":""" & CStr(mateData(CInt(mateNoWk)).ID) & """" & haveData & needData & "},"
+                haveData = ",""have"":" & Replace(CStr(MaterialGridView.Rows(mateNoWk).Cells(所持数.Index).Value), ",", "")
+                needData = ",""need"":" & Replace(CStr(MaterialGridView.Rows(mateNoWk).Cells(必要数.Index).Value), ",", "")
+                res = "{""id"":""" & CStr(mateData(mateNoWk).ID) & """" & haveData & needData & "},"
                 outputJson.Append(res)
             End If
         Next
@@ -439,19 +439,19 @@ Partial Public Class OperatorManagement
                 ' The operator code is read from each row the grid holds (fewer while filtered).
                 For Idx As Long = 0 To OperatorGridView.Rows.Count - 1
 
-                    Dim OpeCode As Long = CLng(OperatorGridView.Rows(CInt(Idx)).Cells(defaultSort.Index).Value)
+                    Dim OpeCode As Long = CLng(OperatorGridView.Rows(Idx).Cells(defaultSort.Index).Value)
 
                     'レア度変換
-                    If groupDic.ContainsKey(operatorData(CInt(OpeCode)).Rarity) Then
+                    If groupDic.ContainsKey(operatorData(OpeCode).Rarity) Then
 
                         Dim opeLvl As OperatorLevel
                         ' The checkbox decides whether the bulk values go into the current levels
                         ' or the target levels.
                         If .CurrentCheck.Checked Then
-                            opeLvl = userOperatorLevel(CInt(OpeCode)).CurrentLevel
+                            opeLvl = userOperatorLevel(OpeCode).CurrentLevel
                             Bulk(wInput, OpeCode, opeLvl)
                         Else
-                            opeLvl = userOperatorLevel(CInt(OpeCode)).TargetLevel
+                            opeLvl = userOperatorLevel(OpeCode).TargetLevel
                             Bulk(wInput, OpeCode, opeLvl)
                         End If
 
@@ -479,29 +479,29 @@ Partial Public Class OperatorManagement
     Private Sub Bulk(ByRef inputLvl As StInputBulk, no As Long, ByRef opeLvl As OperatorLevel)
 
         '素質/レベルの更新
-        If Not operatorData(CInt(no)).Upgrade Then
+        If Not operatorData(no).Upgrade Then
             '昇進前提の場合 (潜在,信頼度は一括設定から除外)
 
             If inputLvl.EliteValidFlg Then opeLvl.Elite = CShort(inputLvl.Elite)
             If inputLvl.LevelValidFlg Then opeLvl.Level = CShort(inputLvl.Level)
         End If
 
-        If inputLvl.SkillValidFlg AndAlso operatorData(CInt(no)).ValidSkillLevel Then opeLvl.Skill = CShort(inputLvl.Skill)
+        If inputLvl.SkillValidFlg AndAlso operatorData(no).ValidSkillLevel Then opeLvl.Skill = CShort(inputLvl.Skill)
 
-        If inputLvl.Skill1ValidFlg AndAlso operatorData(CInt(no)).ValidSkill1Level Then opeLvl.Skill1 = CShort(inputLvl.Skill1)
+        If inputLvl.Skill1ValidFlg AndAlso operatorData(no).ValidSkill1Level Then opeLvl.Skill1 = CShort(inputLvl.Skill1)
 
-        If inputLvl.Skill2ValidFlg AndAlso operatorData(CInt(no)).ValidSkill2Level Then opeLvl.Skill2 = CShort(inputLvl.Skill2)
+        If inputLvl.Skill2ValidFlg AndAlso operatorData(no).ValidSkill2Level Then opeLvl.Skill2 = CShort(inputLvl.Skill2)
 
-        If inputLvl.Skill3ValidFlg AndAlso operatorData(CInt(no)).ValidSkill3Level Then opeLvl.Skill3 = CShort(inputLvl.Skill3)
+        If inputLvl.Skill3ValidFlg AndAlso operatorData(no).ValidSkill3Level Then opeLvl.Skill3 = CShort(inputLvl.Skill3)
 
         'モジュール更新
-        If inputLvl.ModuleXValidFlg AndAlso operatorData(CInt(no)).ValidModuleDataX Then opeLvl.ModuleX = CShort(inputLvl.ModuleX)
+        If inputLvl.ModuleXValidFlg AndAlso operatorData(no).ValidModuleDataX Then opeLvl.ModuleX = CShort(inputLvl.ModuleX)
 
-        If inputLvl.ModuleYValidFlg AndAlso operatorData(CInt(no)).ValidModuleDataY Then opeLvl.ModuleY = CShort(inputLvl.ModuleY)
+        If inputLvl.ModuleYValidFlg AndAlso operatorData(no).ValidModuleDataY Then opeLvl.ModuleY = CShort(inputLvl.ModuleY)
 
-        If inputLvl.ModuleDValidFlg AndAlso operatorData(CInt(no)).ValidModuleDataD Then opeLvl.ModuleD = CShort(inputLvl.ModuleD)
+        If inputLvl.ModuleDValidFlg AndAlso operatorData(no).ValidModuleDataD Then opeLvl.ModuleD = CShort(inputLvl.ModuleD)
 
-        If inputLvl.ModuleAValidFlg AndAlso operatorData(CInt(no)).ValidModuleDataA Then opeLvl.ModuleA = CShort(inputLvl.ModuleA)
+        If inputLvl.ModuleAValidFlg AndAlso operatorData(no).ValidModuleDataA Then opeLvl.ModuleA = CShort(inputLvl.ModuleA)
 
     End Sub
 
@@ -549,7 +549,7 @@ Partial Public Class OperatorManagement
     Private Sub DataClear(sel As Integer)
 
         For idx As Long = 0 To opeCnt - 1
-            userOperatorLevel(CInt(idx)).DataClear(CType(sel, DataClearRange))
+            userOperatorLevel(idx).DataClear(CType(sel, DataClearRange))
         Next
 
     End Sub
