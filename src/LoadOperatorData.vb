@@ -115,11 +115,11 @@ Public Class LoadOperatorData
                 Select Case (arraySplited(1))
                     Case 0
                         ' Add throws if the row already lists the material under
-                        ' mateNameIndex(2000).
-                        cost.Add(mateNameIndex(2000), ELITECOIN(CInt(cache), 0))
+                        ' mateNameIndex(OperatorManagement.龍門幣).
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), ELITECOIN(CInt(cache), 0))
                         .Elite(1) = cost
                     Case 1
-                        cost.Add(mateNameIndex(2000), ELITECOIN(CInt(cache), 1))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), ELITECOIN(CInt(cache), 1))
                         .Elite(2) = cost
                     Case 2
                         .SkillLevel(2) = cost
@@ -152,31 +152,31 @@ Public Class LoadOperatorData
                     Case 16
                         .Skill3Level(3) = cost
                     Case 17
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 0))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 0))
                         .ModuleDataX(1) = cost
                     Case 18
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 1))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 1))
                         .ModuleDataX(2) = cost
                     Case 19
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 2))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 2))
                         .ModuleDataX(3) = cost
                     Case 20
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 0))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 0))
                         .ModuleDataY(1) = cost
                     Case 21
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 1))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 1))
                         .ModuleDataY(2) = cost
                     Case 22
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 2))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 2))
                         .ModuleDataY(3) = cost
                     Case 23
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 0))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 0))
                         .ModuleDataD(1) = cost
                     Case 24
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 1))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 1))
                         .ModuleDataD(2) = cost
                     Case 25
-                        cost.Add(mateNameIndex(2000), MODULECOIN(CInt(cache), 2))
+                        cost.Add(mateNameIndex(OperatorManagement.龍門幣), MODULECOIN(CInt(cache), 2))
                         .ModuleDataD(3) = cost
                     Case 26
                         .ModuleDataA(1) = cost
