@@ -149,12 +149,12 @@ Public Class Form3_TargetInput
     Private Sub EnableRelatedTextBox(checkBox As CheckBox)
         ' Drop "ValidCkeck" and prefix "Tgt", e.g. EliteValidCkeck gives TgtElite. Both names must
         ' stay paired, and the text box must sit directly on the form.
-        Dim reletedTextBoxleName As String = "Tgt" + checkBox.Name.Replace("ValidCkeck", "")
-        DirectCast(Me.Controls(reletedTextBoxleName), TextBox).Enabled = True
+        Dim relatedTextBoxName As String = "Tgt" + checkBox.Name.Replace("ValidCkeck", "")
+        DirectCast(Me.Controls(relatedTextBoxName), TextBox).Enabled = True
     End Sub
 
     Private Sub DisableRelatedTextBox(checkBox As CheckBox)
-        Dim reletedTextBoxleName As String = "Tgt" + checkBox.Name.Replace("ValidCkeck", "")
-        DirectCast(Me.Controls(reletedTextBoxleName), TextBox).Enabled = False
+        Dim relatedTextBoxName As String = "Tgt" + checkBox.Name.Replace("ValidCkeck", "")
+        DirectCast(Me.Controls(relatedTextBoxName), TextBox).Enabled = False
     End Sub
 End Class

@@ -93,8 +93,8 @@ Partial Public Class OperatorManagement
 
         End If
 
-        Dim ap As Boolean = NotGlobalAlready.Checked
-        Dim pa As Boolean = NotPossessionSW.Checked
+        Dim releasedOnly As Boolean = NotGlobalAlready.Checked
+        Dim ownedOnly As Boolean = NotPossessionSW.Checked
 
 
         For rowOpe As Integer = 0 To OperatorGridView.Rows.Count - 1
@@ -110,10 +110,10 @@ Partial Public Class OperatorManagement
             End If
 
             ' When NotGlobalAlready is checked, only operators marked Already pass.
-            If Not ap OrElse operatorData(CInt(tmpcode)).Already Then totalOK += 1
+            If Not releasedOnly OrElse operatorData(CInt(tmpcode)).Already Then totalOK += 1
             ' When NotPossessionSW is checked, an operator passes if its potential is above 0. A
             ' code containing "_" also passes when the operator at code - 1 has potential 6.
-            If Not pa OrElse (userOperatorLevel(CInt(tmpcode)).Potential > 0) OrElse _
+            If Not ownedOnly OrElse (userOperatorLevel(CInt(tmpcode)).Potential > 0) OrElse _
                 (operatorData(CInt(tmpcode)).Code.Contains("_") AndAlso userOperatorLevel(CInt(tmpcode - 1)).Potential = 6) Then totalOK += 1
 
             ' An empty group selection passes every operator.
@@ -132,7 +132,7 @@ Partial Public Class OperatorManagement
 
             '現在/目標のモジュール入力色
             If operatorData(CInt(tmpcode)).ValidModuleDataX Then
-                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleX Then
+                If releasedOnly AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleX Then
                     OperatorGridView.Rows(rowOpe).Cells(現在モジュールX.Index).Style.BackColor = useStyle.OutOfCalc
                     OperatorGridView.Rows(rowOpe).Cells(目標モジュールX.Index).Style.BackColor = useStyle.OutOfCalc
                 Else
@@ -142,7 +142,7 @@ Partial Public Class OperatorManagement
             End If
 
             If operatorData(CInt(tmpcode)).ValidModuleDataY Then
-                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleY Then
+                If releasedOnly AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleY Then
                     OperatorGridView.Rows(rowOpe).Cells(現在モジュールY.Index).Style.BackColor = useStyle.OutOfCalc
                     OperatorGridView.Rows(rowOpe).Cells(目標モジュールY.Index).Style.BackColor = useStyle.OutOfCalc
                 Else
@@ -152,7 +152,7 @@ Partial Public Class OperatorManagement
             End If
 
             If operatorData(CInt(tmpcode)).ValidModuleDataD Then
-                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleD Then
+                If releasedOnly AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleD Then
                     OperatorGridView.Rows(rowOpe).Cells(現在モジュールD.Index).Style.BackColor = useStyle.OutOfCalc
                     OperatorGridView.Rows(rowOpe).Cells(目標モジュールD.Index).Style.BackColor = useStyle.OutOfCalc
                 Else
@@ -162,7 +162,7 @@ Partial Public Class OperatorManagement
             End If
 
             If operatorData(CInt(tmpcode)).ValidModuleDataA Then
-                If ap AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleA Then
+                If releasedOnly AndAlso Not operatorData(CInt(tmpcode)).Alr_ModuleA Then
                     OperatorGridView.Rows(rowOpe).Cells(現在モジュールA.Index).Style.BackColor = useStyle.OutOfCalc
                     OperatorGridView.Rows(rowOpe).Cells(目標モジュールA.Index).Style.BackColor = useStyle.OutOfCalc
                 Else
