@@ -279,7 +279,7 @@ Public Class Form10_EventPlan
         sData.AppendLine(sColTitle)
 
         For rows = 0 To EventPlanGridView.Rows.Count - 1
-            If EventPlanGridView.Rows(rows).Cells(素材ID.Index).Value = 1000 Then           'Skip 1000
+            If EventPlanGridView.Rows(rows).Cells(素材ID.Index).Value = OperatorManagement.経験値 Then           'Skip 1000
             Else
                 cellVal = ""
                 For col = 所持数.Index + 1 To EventPlanGridView.Columns.Count - 1

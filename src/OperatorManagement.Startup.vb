@@ -89,7 +89,7 @@ Partial Public Class OperatorManagement
                 Assign(True, .Cells(必要数.Index).ReadOnly, .Cells(加工反映.Index).ReadOnly, .Cells(不足数.Index).ReadOnly, .Cells(余り.Index).ReadOnly, , , , , )
                 ' IDs 1 to 4 get the not-covered color on their result cells instead of zero
                 ' values.
-                If {1, 2, 3, 4}.Contains(CInt(mateData(matSort).ID)) Then
+                If {上級作戦記録, 中級作戦記録, 初級作戦記録, 入門作戦記録}.Contains(CLng(mateData(matSort).ID)) Then
                     Assign(useColor.NotCoveredColor, .Cells(必要数.Index).Style.BackColor, .Cells(加工反映.Index).Style.BackColor, .Cells(不足数.Index).Style.BackColor, .Cells(余り.Index).Style.BackColor)
                 Else
                     Assign(0, .Cells(必要数.Index).Value, .Cells(加工反映.Index).Value, .Cells(不足数.Index).Value, .Cells(余り.Index).Value)
